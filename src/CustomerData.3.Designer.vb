@@ -1,0 +1,55 @@
+Partial Class CustomerData
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents Label_HatefulFood As System.Windows.Forms.Label
+    Friend WithEvents Label_FavoriteFood As System.Windows.Forms.Label
+    Friend WithEvents Label_HatefulDrink As System.Windows.Forms.Label
+    Friend WithEvents Label_FavoriteDrink As System.Windows.Forms.Label
+    Friend WithEvents HatefulFood As System.Windows.Forms.RichTextBox
+    Friend WithEvents FavoriteFood As System.Windows.Forms.RichTextBox
+    Friend WithEvents HatefulDrink As System.Windows.Forms.RichTextBox
+    Friend WithEvents OtherMemo As System.Windows.Forms.RichTextBox
+    Friend WithEvents SalesStaff As System.Windows.Forms.ComboBox
+    Friend WithEvents Label_SalesStaff As System.Windows.Forms.Label
+    Friend WithEvents Label_RFMvalue As System.Windows.Forms.Label
+    Friend WithEvents Label_Rank As System.Windows.Forms.Label
+    Friend WithEvents FontDialog1 As System.Windows.Forms.FontDialog
+    Friend WithEvents Rank As System.Windows.Forms.ComboBox
+    Friend WithEvents RFMvalue As System.Windows.Forms.TextBox
+    Friend WithEvents Label_EmailReception As System.Windows.Forms.Label
+    Friend WithEvents ContactPlace As System.Windows.Forms.ComboBox
+    Friend WithEvents ContactMethod As System.Windows.Forms.ComboBox
+    Friend WithEvents Label_ContactPlace As System.Windows.Forms.Label
+    Friend WithEvents Label_ContactMethod As System.Windows.Forms.Label
+    Friend WithEvents EmailReception As System.Windows.Forms.ComboBox
+    Friend WithEvents Sex As System.Windows.Forms.ComboBox
+    Friend WithEvents WeddingDay As System.Windows.Forms.ComboBox
+    Friend WithEvents WeddingMonth As System.Windows.Forms.ComboBox
+    Friend WithEvents Birthday As System.Windows.Forms.ComboBox
+    Friend WithEvents BirthMonth As System.Windows.Forms.ComboBox
+    Friend WithEvents SplitContainer1 As System.Windows.Forms.SplitContainer
+    Friend WithEvents DataGridView2 As System.Windows.Forms.DataGridView
+    Friend WithEvents DataGridView1 As System.Windows.Forms.DataGridView
+    Friend WithEvents CustomerDataBindingSource As System.Windows.Forms.BindingSource
+    Friend WithEvents btnListOpen1 As System.Windows.Forms.Button
+    Friend WithEvents btnListOpen2 As System.Windows.Forms.Button
+    Friend WithEvents btnListOpen4 As System.Windows.Forms.Button
+    Friend WithEvents btnListOpen3 As System.Windows.Forms.Button
+    Friend WithEvents WeddingYear As System.Windows.Forms.TextBox
+    Friend WithEvents BirthYear As System.Windows.Forms.TextBox
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents txtTotalPrice As System.Windows.Forms.TextBox
+    Friend WithEvents その他ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuMaster As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuStaff As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuRank As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuMailReceive As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuContactMethod As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuContactPlace As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents mnuHelpFile As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuVersion As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ヘルプToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuHelp As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents btnClose As System.Windows.Forms.Button
+End Class

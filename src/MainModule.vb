@@ -1,0 +1,37 @@
+Module MainModule
+
+	Public Const MDB_FILE_NAME As String = "ZALLALOR.mdb"
+	Public strMDBFileName As String
+
+	Public Const REG_FILE_NAME As String = "regPLAT.nbs"
+	Public strMDBPasswd As String
+	Public Const REGPASS As String = "Pelvolor459"
+
+	Public RegUserName As String
+	Public RegGroupName As String
+	Public RegCodeNumber As String
+	Public ModeFlag As Short
+
+	Public SerialCode As String
+	Public RegSerialKey1 As String
+	Public RegSerialKey2 As String
+	Public RegSerialKey3 As String
+	Public CryptFlag As String
+	Public CryptCode As String
+
+	Public OrgCode As String
+	Public RegVersion As String
+	Public OrgPasswd As String
+	Public CryptPasswd As String
+	Public TopMenuOpenFlag As Short = 0
+
+	Public SerialCodeMD5 As String
+	Public StateValue As Short
+
+	Public lngOpenFormID As Long
+	Public strBPPFilePath As String
+	Public strBMPFilePath As String
+	Public strBRFMFilePath As String
+	Public strArrayWP() As String
+
+End Module

@@ -1,0 +1,6 @@
+Partial Class ZALLALORDataSet
+    Partial Class OrderRecordDataTable
+
+    End Class
+
+End Class

@@ -1,0 +1,238 @@
+Public Class tasteList
+
+    ' データベース文字列
+    Private strCnString As String = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & _
+     strMDBFileName & ";Jet OLEDB:Database Password=" & strMDBPasswd & ";"
+
+    'オブジェクトの生成
+    Private Conn As New OleDb.OleDbConnection(strCnString)
+    Private dtSet As New DataSet("List")
+    Private dtAdp As OleDb.OleDbDataAdapter
+    Private dtTb As DataTable
+
+    Private strFormTitle, strTableName As String
+    Private strDisplayMember As String
+    Private strValueMember As String
+    Private flgEntryCheck As String
+    Private cBuild As OleDb.OleDbCommandBuilder
+
+    ''' <summary>
+    ''' TableName goes into the SQL text as it is. It must name a table with an ID column and the
+    ''' item as its second column.
+    ''' </summary>
+    Public Sub New(ByVal TableName As String, ByVal FormTitle As String)
+
+        InitializeComponent()
+
+        '呼び出し元の値を引き継ぐ
+        strTableName = TableName
+        strFormTitle = FormTitle
+
+    End Sub
+
+    ' データ取得関数
+    Public Function GetValue() As String
+
+        Dim strGetValue As String = ""
+        Dim i As Integer
+        For i = 0 To dgvTasteList.RowCount - 1
+            ' Only a selected cell in the item column counts, and blank items are skipped. Rows
+            ' are joined in grid order, so selecting "A" and "B" gives "A" & vbCrLf & "B". With no
+            ' selection the result is "".
+            If (dgvTasteList.Rows(i).Cells(1).Selected) And Trim(dgvTasteList.Rows(i).Cells(1).Value) <> "" Then
+                If strGetValue = "" Then
+                    strGetValue = dgvTasteList.Rows(i).Cells(1).Value.ToString()
+                Else
+                    strGetValue = strGetValue & vbCrLf & dgvTasteList.Rows(i).Cells(1).Value.ToString()
+                End If
+            End If
+        Next
+
+        Return strGetValue
+
+    End Function
+
+    Private Sub OK_Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OK_Button.Click
+        Me.DialogResult = System.Windows.Forms.DialogResult.OK
+        Me.Close()
+    End Sub
+
+    Private Sub Cancel_Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Cancel_Button.Click
+        Me.DialogResult = System.Windows.Forms.DialogResult.Cancel
+        Me.Close()
+    End Sub
+
+    ' データセット関数
+    Private Sub TasteList_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        Me.Text = strFormTitle
+        ' Clearing first keeps Fill from appending a second copy of every row.
+        dtSet.Clear()
+        dtAdp = New OleDb.OleDbDataAdapter("SELECT * FROM " & strTableName, Conn)
+        dtAdp.Fill(dtSet, "List")
+        ' ReDataSetSub refills this same "List" table, so the grid stays bound after every
+        ' refresh.
+        dgvTasteList.DataSource = dtSet.Tables("List")
+
+        ' While this is True, CellValueChanged returns at once, so binding and column setup during
+        ' load never write to the database.
+        flgEntryCheck = True
+        dgvTasteList.RowHeadersWidth = 25
+        dgvTasteList.MultiSelect = True
+        dgvTasteList.AllowUserToDeleteRows = False
+
+        Dim numVue As Integer = 0
+        ' Column 0 must be ID and column 1 the item text; GetValue and CellEnter rely on these
+        ' positions.
+        dgvTasteList.Columns(numVue).HeaderText = "ID"
+        dgvTasteList.Columns(numVue).Width = 35
+        dgvTasteList.Columns("ID").Visible = False
+
+        numVue += 1
+        dgvTasteList.Columns(numVue).HeaderText = "品目"
+        dgvTasteList.Columns(numVue).Width = 290
+
+        numVue += 1
+        flgEntryCheck = False
+
+    End Sub
+
+    Private Sub dgvTasteList_CellValueChanged(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dgvTasteList.CellValueChanged
+        'レコードの内容が変わったらトリガが発動
+        If CBool(flgEntryCheck) Then Exit Sub
+        ' An empty ID means the row has no database record yet, so the edit becomes an INSERT
+        ' instead of an UPDATE.
+        If dgvTasteList.CurrentRow.Cells(0).Value.ToString = "" Then
+            Call DataGridViewRowAdd()
+            Exit Sub
+        End If
+
+        '更新処理を行う
+        Try
+            Conn.Open()
+            Dim i As Integer, strTmp As String
+            Dim sysCmd As OleDb.OleDbCommand
+            Dim strSql As String
+            i = dgvTasteList.CurrentCell.ColumnIndex
+            strTmp = dgvTasteList.Columns(i).Name.ToString
+            ' OleDb binds ? placeholders by position, not by name, so the value parameter must be
+            ' added before the ID parameter.
+            strSql = "UPDATE " & strTableName & " SET " & strTmp & "=? WHERE ID=?"
+            sysCmd = New OleDb.OleDbCommand(strSql, Conn)
+            sysCmd.Parameters.AddWithValue("@Value", dgvTasteList.CurrentCell.Value.ToString)
+            sysCmd.Parameters.AddWithValue("@ID", dgvTasteList.CurrentRow.Cells(0).Value)
+            sysCmd.ExecuteNonQuery()
+        Catch ex As Exception ' エラー処理
+            MessageBox.Show("レコードの更新に失敗しました。", "ZALLALOR", MessageBoxButtons.OK, MessageBoxIcon.Hand)
+        Finally
+            If Conn Is Nothing = False Then
+                Conn.Close()
+            End If
+
+        End Try
+
+    End Sub
+
+    ' レコード追加時のトリガ
+    Private Sub DataGridViewRowAdd()
+
+        If dgvTasteList.CurrentCell.Value.ToString = "" Then
+            Exit Sub
+        End If
+
+        Try
+
+            Conn.Open()
+            Dim i As Integer, strTmp As String
+            i = dgvTasteList.CurrentCell.ColumnIndex
+            strTmp = dgvTasteList.Columns(i).Name.ToString
+            'レコード追加を行う(名前のみ(ID採番で自動))
+            If strTmp = "ID" Then
+                MessageBox.Show("IDは直接編集することはできません。", "ZALLALOR", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                ' Leaving here still runs Finally, which closes the connection.
+                Exit Sub
+            End If
+            Dim strSql As String = ""
+            Dim sysCmd As OleDb.OleDbCommand
+            strSql = "INSERT INTO " & strTableName & "(" & strTmp & ") VALUES (?)"
+            sysCmd = New OleDb.OleDbCommand(strSql, Conn)
+            sysCmd.Parameters.AddWithValue("@Value", dgvTasteList.CurrentCell.Value.ToString)
+            sysCmd.ExecuteNonQuery()
+            ' Refilling brings in the ID the database assigned; otherwise the row keeps an empty
+            ' ID and the next edit inserts it again.
+            ReDataSetSub()
+
+        Catch ex As Exception ' エラー処理
+            MessageBox.Show("レコードの追加に失敗しました。", "ZALLALOR", MessageBoxButtons.OK, MessageBoxIcon.Hand)
+        Finally
+            If Conn Is Nothing = False Then
+                Conn.Close()
+            End If
+
+        End Try
+
+    End Sub
+
+    Private Sub dgvTasteList_KeyUp(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles dgvTasteList.KeyUp
+
+        Dim intCnt As Integer
+        Dim strSql As String
+
+        Select Case e.KeyCode
+            Case Keys.Delete
+                If dgvTasteList.SelectedRows.Count = 0 Then Exit Sub
+                ' A lone selected placeholder row has no record, so there is nothing to delete.
+                If dgvTasteList.SelectedRows.Count = 1 And dgvTasteList.CurrentRow.IsNewRow = True Then
+                    Exit Sub
+                End If
+                If MessageBox.Show("レコードを削除してよろしいですか", "ZALLALOR", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = System.Windows.Forms.DialogResult.Yes Then
+                    Me.dgvTasteList.AllowUserToDeleteRows = True
+                    Try
+                        Conn.Open()
+                        Dim sysCmd As OleDb.OleDbCommand
+                        ' Rows are deleted by their ID while the grid is left unchanged, so the
+                        ' row indexes stay stable until the refill at the end of the loop.
+                        For intCnt = 0 To dgvTasteList.RowCount - 1
+                            If dgvTasteList.Rows(intCnt).Selected = True And dgvTasteList.Rows(intCnt).IsNewRow = False Then
+                                strSql = "DELETE FROM " & strTableName & " WHERE (ID=?)"
+                                sysCmd = New OleDb.OleDbCommand(strSql, Conn)
+                                sysCmd.Parameters.AddWithValue("@ID", dgvTasteList(0, intCnt).Value)
+                                sysCmd.ExecuteNonQuery()
+                            End If
+                        Next
+                        ReDataSetSub()
+
+                    Catch ex As Exception ' エラー処理
+                        MessageBox.Show("レコードの削除に失敗しました。", "ZALLALOR", MessageBoxButtons.OK, MessageBoxIcon.Hand)
+                    Finally
+                        If Conn Is Nothing = False Then
+                            Conn.Close()
+                        End If
+
+                    End Try
+
+                End If
+        End Select
+
+    End Sub
+
+    Public Sub ReDataSetSub()
+        dtSet.Clear()
+        dtAdp = New OleDb.OleDbDataAdapter("SELECT * FROM " & strTableName, Conn)
+        dtAdp.Fill(dtSet, "List")
+        dgvTasteList.AllowUserToDeleteRows = False
+    End Sub
+
+    Private Sub dgvTasteList_CellEnter(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dgvTasteList.CellEnter
+
+        Dim numCellNum As Integer = e.ColumnIndex
+        Select Case numCellNum
+            '品目
+            Case 1
+                ' Hiragana input is switched on only for the item column.
+                dgvTasteList.ImeMode = Windows.Forms.ImeMode.Hiragana
+            Case Else 'その他
+                dgvTasteList.ImeMode = Windows.Forms.ImeMode.Disable
+        End Select
+
+    End Sub
+End Class
