@@ -161,13 +161,13 @@ Namespace Global.System.Data.OleDb
         ''' </summary>
         Private Shared Function ColumnValue(ByVal rdr As Mono.Data.Sqlite.SqliteDataReader, ByVal i As Integer, ByVal typ As Type) As Object
             If rdr.IsDBNull(i) Then Return DBNull.Value
-            Dim objRaw As Object = rdr.GetValue(i)
             If typ Is GetType(DateTime) Then
+                Dim strDate As String = rdr.GetString(i)
                 Dim dtmValue As DateTime
-                If TypeOf objRaw Is DateTime Then Return objRaw
-                If DateTime.TryParse(CStr(objRaw), dtmValue) OrElse DateTime.TryParse(CStr(objRaw), Globalization.CultureInfo.InvariantCulture, Globalization.DateTimeStyles.None, dtmValue) Then Return dtmValue
+                If DateTime.TryParse(strDate, dtmValue) OrElse DateTime.TryParse(strDate, Globalization.CultureInfo.InvariantCulture, Globalization.DateTimeStyles.None, dtmValue) Then Return dtmValue
                 Return DBNull.Value
             End If
+            Dim objRaw As Object = rdr.GetValue(i)
             If typ IsNot GetType(String) AndAlso TypeOf objRaw Is String AndAlso CStr(objRaw).Trim() = "" Then Return DBNull.Value
             Return Convert.ChangeType(objRaw, typ, Globalization.CultureInfo.InvariantCulture)
         End Function

@@ -14,6 +14,10 @@ Public MustInherit Class ProgramTest
 
     Protected Sub New()
         File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "ZALLALOR.mdb"), Database)
+        ' The program's globals start empty, as in a new process.
+        For Each fld In GetType(MainModule).GetFields(Reflection.BindingFlags.Static Or Reflection.BindingFlags.Public)
+            If Not fld.IsLiteral Then fld.SetValue(Nothing, Nothing)
+        Next
         Ui.Run(Sub()
                    Registry.CurrentUser.DeleteSubKeyTree("Software\Pelvolor", False)
                    Registry.LocalMachine.DeleteSubKeyTree("SOFTWARE\Pelvolor", False)
@@ -37,16 +41,18 @@ Public MustInherit Class ProgramTest
         Return Start(Ui.Use(Of DialogLicensing)(Sub(f) Ui.Click(f.Accept_Button)), Ui.Use(Of DialogTrial)(Sub(f) Ui.Click(f.OK_Button)))
     End Function
 
-    ''' <summary>Runs SQL on the test's database, as data put in by an earlier session.</summary>
-    Protected Function Sql(ByVal text As String) As DataTable
+    ''' <summary>Runs SQL on the test's database as data put in or read by hand; dates come as stored text.</summary>
+    Protected Function Sql(ByVal text As String) As List(Of Object())
+        Dim rows As New List(Of Object())
         Using conn As New Mono.Data.Sqlite.SqliteConnection("Data Source=" & Database)
             conn.Open()
-            Using cmd As New Mono.Data.Sqlite.SqliteCommand(text, conn)
-                Dim dt As New DataTable()
-                dt.Load(cmd.ExecuteReader())
-                Return dt
+            Using rdr = New Mono.Data.Sqlite.SqliteCommand(text, conn).ExecuteReader()
+                While rdr.Read()
+                    rows.Add(Enumerable.Range(0, rdr.FieldCount).Select(Function(i) If(rdr.IsDBNull(i), Nothing, If(rdr.GetDataTypeName(i) = "DATETIME", rdr.GetString(i), rdr.GetValue(i)))).ToArray())
+                End While
             End Using
         End Using
+        Return rows
     End Function
 
     Public Sub Dispose() Implements IDisposable.Dispose

@@ -10,8 +10,8 @@ Public Class TopMenuTests
                    Assert.Equal(1, ClassRegistry.getLicensingValue())
                End Sub)
         Dim rows = Sql("SELECT LoginUserName, ComputerName, TrialLimitDate FROM MSysACEpl")
-        Assert.Equal(1, rows.Rows.Count)
-        Assert.Equal(Environment.UserName, rows.Rows(0)(0))
+        Assert.Equal(1, rows.Count)
+        Assert.Equal(Environment.UserName, rows(0)(0))
         Dim msgs = Ui.Answer(Sub() Ui.Click(Forms.TopMenu.SearchButton), Ui.Reply(DialogResult.OK))
         Assert.Equal("検索: 検索項目を選択してください。", msgs(0))
     End Sub

@@ -35,7 +35,7 @@ Module Ui
                          done.Set()
                      End Try
                  End Sub)
-        If Not done.Wait(120000) Then Throw New TimeoutException("The UI step did not finish.")
+        If Not done.Wait(60000) Then Throw New TimeoutException("The UI step did not finish.")
         If err IsNot Nothing Then Throw New Exception(err.ToString(), err)
     End Sub
 
@@ -47,22 +47,25 @@ Module Ui
         Dim said As New List(Of String)
         Run(Sub()
                 Dim pending As New Queue(Of Action(Of Form))(answers)
+                Dim failure As Exception = Nothing
                 Dim handled As New HashSet(Of Form)
                 Dim timer As New System.Windows.Forms.Timer With {.Interval = 50}
                 AddHandler timer.Tick, Sub()
-                                           handled.RemoveWhere(Function(f) Not f.Visible)
-                                           For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
-                                               If f.Visible AndAlso f.Modal AndAlso Not handled.Contains(f) Then
-                                                   handled.Add(f)
-                                                   said.Add(Says(f))
-                                                   If pending.Count = 0 Then
-                                                       f.DialogResult = DialogResult.Cancel
-                                                       f.Close()
-                                                   Else
-                                                       pending.Dequeue()(f)
-                                                   End If
-                                               End If
-                                           Next
+                                           handled.RemoveWhere(Function(w) Not w.Visible)
+                                           ' Only the innermost window is the one a person can answer.
+                                           Dim f As Form = Application.OpenForms.Cast(Of Form)().LastOrDefault(Function(w) w.Visible AndAlso w.Modal)
+                                           If f IsNot Nothing AndAlso Not handled.Contains(f) Then
+                                               handled.Add(f)
+                                               said.Add(Says(f))
+                                               Try
+                                                   If pending.Count = 0 Then Throw New InvalidOperationException("No answer for: " & said.Last())
+                                                   pending.Dequeue()(f)
+                                               Catch ex As Exception
+                                                   If failure Is Nothing Then failure = ex
+                                                   f.DialogResult = DialogResult.Cancel
+                                                   f.Close()
+                                               End Try
+                                           End If
                                        End Sub
                 timer.Start()
                 Try
@@ -70,6 +73,7 @@ Module Ui
                 Finally
                     timer.Dispose()
                 End Try
+                If failure IsNot Nothing Then Throw New Exception(failure.Message & "; seen: " & String.Join(" | ", said), failure)
                 Assert.True(pending.Count = 0, "Windows that did not open: " & pending.Count & "; seen: " & String.Join(" | ", said))
             End Sub)
         Return said
