@@ -91,11 +91,13 @@ Partial Public Class CustomerData
         ContactPlace.DataBindings.Add("Text", dtSet.Tables("Customer"), "ContactPlace")
         CustomerName.DataBindings.Add("Text", dtSet.Tables("Customer"), "CustomerName")
         Furigana.DataBindings.Add("Text", dtSet.Tables("Customer"), "Furigana")
-        RegDate.DataBindings.Add("Text", dtSet.Tables("Customer"), "RegDate")
+        ' Mono's DateTimePicker takes as Text only the text it shows (the long date, "D"), so the
+        ' date is formatted so for it.
+        RegDate.DataBindings.Add("Text", dtSet.Tables("Customer"), "RegDate", True, DataSourceUpdateMode.OnValidation, "", "D")
         MailAddress1.DataBindings.Add("Text", dtSet.Tables("Customer"), "MailAddress1")
         MailAddress2.DataBindings.Add("Text", dtSet.Tables("Customer"), "MailAddress2")
         MailAddress3.DataBindings.Add("Text", dtSet.Tables("Customer"), "MailAddress3")
-        UpdateDate.DataBindings.Add("Text", dtSet.Tables("Customer"), "UpdateDate")
+        UpdateDate.DataBindings.Add("Text", dtSet.Tables("Customer"), "UpdateDate", True, DataSourceUpdateMode.OnValidation, "", "D")
         BirthYear.DataBindings.Add("Text", dtSet.Tables("Customer"), "BirthYear")
         BirthMonth.DataBindings.Add("Text", dtSet.Tables("Customer"), "BirthMonth")
         Birthday.DataBindings.Add("Text", dtSet.Tables("Customer"), "Birthday")

@@ -22,6 +22,9 @@ Public Class TopMenu
 
     Private Sub Button_CustomerDataOpen_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button_CustomerDataOpen.Click
         CustomerData.ShowDialog()
+        ' Under Mono with no window manager the window is not activated again when the dialog
+        ' closes, so the reload that Activated does is asked for here.
+        TopMenu_Activated(Me, EventArgs.Empty)
     End Sub
 
     Private Sub TopMenu_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Activated
@@ -311,6 +314,7 @@ Public Class TopMenu
 
     Private Sub mnuMdbFileSet_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuMdbFileSet.Click
         DialogMdbSet.ShowDialog()
+        TopMenu_Activated(Me, EventArgs.Empty)
     End Sub
 
     Private Sub mnuExit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuExit.Click
@@ -331,6 +335,7 @@ Public Class TopMenu
         ' The ID is stored before the customer dialog opens.
         lngOpenFormID = DataGridView.CurrentRow.Cells(0).Value.ToString()
         CustomerData.ShowDialog()
+        TopMenu_Activated(Me, EventArgs.Empty)
     End Sub
 
     Private Sub SearchButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SearchButton.Click
