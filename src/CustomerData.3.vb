@@ -13,7 +13,7 @@ Partial Public Class CustomerData
     Private Sub mnuHelp_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuHelp.Click
         ' The help file is expected in the application folder and opens through its file
         ' association.
-        System.Diagnostics.Process.Start(My.Application.Info.DirectoryPath & "\ZALLALOR.chm")
+        ShellOpen(My.Application.Info.DirectoryPath & "\ZALLALOR.chm")
     End Sub
 
     Private Sub mnuClose_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuClose.Click

@@ -34,4 +34,14 @@ Module MainModule
 	Public strBRFMFilePath As String
 	Public strArrayWP() As String
 
+	''' <summary>
+	''' Hands a web address or a document to the desktop's opener. Mono's Process.Start does not
+	''' fall back to the opener (xdg-open) for them, so there it is started by name, with the
+	''' backslashes of a Windows path turned round.
+	''' </summary>
+	Public Function ShellOpen(ByVal Target As String) As Process
+		If Environment.OSVersion.Platform <> PlatformID.Unix Then Return Process.Start(Target)
+		Return Process.Start("xdg-open", """" & Target.Replace("\"c, "/"c) & """")
+	End Function
+
 End Module

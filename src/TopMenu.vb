@@ -252,52 +252,52 @@ Public Class TopMenu
     End Sub
 
     Private Sub mnuSerial_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuSerial.Click
-        System.Diagnostics.Process.Start("http://www.sample-soft.example/software/zallalor/zallalor.html")
+        ShellOpen("http://www.sample-soft.example/software/zallalor/zallalor.html")
     End Sub
 
     Private Sub mnuHelpFile_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuHelpFile.Click
         Dim TopPath As String = My.Application.Info.DirectoryPath
-        System.Diagnostics.Process.Start(TopPath & "\ZALLALOR.chm")
+        ShellOpen(TopPath & "\ZALLALOR.chm")
     End Sub
 
     Private Sub nmuHome_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles nmuHome.Click
-        System.Diagnostics.Process.Start("http://www.sample-soft.example/")
+        ShellOpen("http://www.sample-soft.example/")
     End Sub
 
     Private Sub mnuADB_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuADB.Click
-        System.Diagnostics.Process.Start("http://www.access-db.example/")
+        ShellOpen("http://www.access-db.example/")
     End Sub
 
     Private Sub mnuIMN_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuIMN.Click
-        System.Diagnostics.Process.Start("http://www.sample-news.example")
+        ShellOpen("http://www.sample-news.example")
     End Sub
 
     Private Sub mnuPLA_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuPLA.Click
-        System.Diagnostics.Process.Start("http://www.zallalor.example")
+        ShellOpen("http://www.zallalor.example")
     End Sub
 
     Private Sub mnuW3N_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuW3N.Click
-        System.Diagnostics.Process.Start("http://www.w3navi.example")
+        ShellOpen("http://www.w3navi.example")
     End Sub
 
     Private Sub mnuBPP_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuBPP.Click
-        System.Diagnostics.Process.Start("http://www.sample-soft.example/software/bpp/")
+        ShellOpen("http://www.sample-soft.example/software/bpp/")
     End Sub
 
     Private Sub mnuBMP_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuBMP.Click
-        System.Diagnostics.Process.Start("http://www.sample-soft.example/software/bmp/")
+        ShellOpen("http://www.sample-soft.example/software/bmp/")
     End Sub
 
     Private Sub mnuBRFM_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuBRFM.Click
-        System.Diagnostics.Process.Start("http://www.sample-soft.example/software/brfm/")
+        ShellOpen("http://www.sample-soft.example/software/brfm/")
     End Sub
 
     Private Sub mnuBS_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuBS.Click
-        System.Diagnostics.Process.Start("http://www.sample-soft.example/software/bs/")
+        ShellOpen("http://www.sample-soft.example/software/bs/")
     End Sub
 
     Private Sub mnuBD_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuBD.Click
-        System.Diagnostics.Process.Start("http://www.sample-soft.example/software/bdl/")
+        ShellOpen("http://www.sample-soft.example/software/bdl/")
     End Sub
 
     Private Sub mnuRegUser_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuRegUser.Click
