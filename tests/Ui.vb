@@ -47,31 +47,43 @@ Module Ui
         Dim said As New List(Of String)
         Run(Sub()
                 Dim pending As New Queue(Of Action(Of Form))(answers)
-                Dim failure As Exception = Nothing
                 Dim handled As New HashSet(Of Form)
-                Dim timer As New System.Windows.Forms.Timer With {.Interval = 50}
-                AddHandler timer.Tick, Sub()
-                                           handled.RemoveWhere(Function(w) Not w.Visible)
-                                           ' Only the innermost window is the one a person can answer.
-                                           Dim f As Form = Application.OpenForms.Cast(Of Form)().LastOrDefault(Function(w) w.Visible AndAlso w.Modal)
-                                           If f IsNot Nothing AndAlso Not handled.Contains(f) Then
-                                               handled.Add(f)
-                                               said.Add(Says(f))
-                                               Try
-                                                   If pending.Count = 0 Then Throw New InvalidOperationException("No answer for: " & said.Last())
-                                                   pending.Dequeue()(f)
-                                               Catch ex As Exception
-                                                   If failure Is Nothing Then failure = ex
-                                                   f.DialogResult = DialogResult.Cancel
-                                                   f.Close()
-                                               End Try
-                                           End If
-                                       End Sub
-                timer.Start()
+                Dim failure As Exception = Nothing
+                ' A window left open past the time a step may take is closed, so that the next test can run.
+                Dim clock As Diagnostics.Stopwatch = Diagnostics.Stopwatch.StartNew()
+                ' A timer does not tick again while its tick runs, so each answer gets a timer of its
+                ' own for the windows that it opens in turn.
+                Dim watch As Func(Of System.Windows.Forms.Timer) = Nothing
+                watch = Function()
+                            Dim timer As New System.Windows.Forms.Timer With {.Interval = 50}
+                            AddHandler timer.Tick, Sub()
+                                                       handled.RemoveWhere(Function(w) Not w.Visible)
+                                                       ' Only the innermost window is the one a person can answer.
+                                                       Dim f As Form = Application.OpenForms.Cast(Of Form)().LastOrDefault(Function(w) w.Visible AndAlso w.Modal)
+                                                       If f IsNot Nothing AndAlso clock.Elapsed.TotalSeconds > 30 Then f.Close()
+                                                       If f Is Nothing OrElse handled.Contains(f) Then Return
+                                                       handled.Add(f)
+                                                       said.Add(Says(f))
+                                                       Dim inner As System.Windows.Forms.Timer = watch()
+                                                       Try
+                                                           If pending.Count = 0 Then Throw New InvalidOperationException("No answer for: " & said.Last())
+                                                           pending.Dequeue()(f)
+                                                       Catch ex As Exception
+                                                           If failure Is Nothing Then failure = ex
+                                                           f.DialogResult = DialogResult.Cancel
+                                                           f.Close()
+                                                       Finally
+                                                           inner.Dispose()
+                                                       End Try
+                                                   End Sub
+                            timer.Start()
+                            Return timer
+                        End Function
+                Dim outer As System.Windows.Forms.Timer = watch()
                 Try
                     action()
                 Finally
-                    timer.Dispose()
+                    outer.Dispose()
                 End Try
                 If failure IsNot Nothing Then Throw New Exception(failure.Message & "; seen: " & String.Join(" | ", said), failure)
                 Assert.True(pending.Count = 0, "Windows that did not open: " & pending.Count & "; seen: " & String.Join(" | ", said))
