@@ -248,7 +248,8 @@ Partial Public Class CustomerData
         If dtSetSub.Tables("ComeRec").Rows.Count > 0 Then
             ' Because ComeRec is sorted by ComeDateTime descending, cell (0,0) holds the newest
             ' visit time, and that becomes the update date.
-            UpdateDate.Text = DataGridView1(0, 0).Value
+            ' Under Mono the picker's Text takes only its own long date, so the date goes to Value.
+            UpdateDate.Value = DataGridView1(0, 0).Value
         End If
 
     End Sub

@@ -590,4 +590,24 @@ Partial Public Class CustomerData
             Call ExecuteSQL(Me.DataGridView2, e.RowIndex)
         End If
     End Sub
+
+    ' Mono's DataGridView never raises RowValidated. There the row that was left is validated once
+    ' the current cell has moved to another row, when the row's edit has been committed.
+    Private intCurrentRow() As Integer = {-1, -1}
+
+    Private Sub DataGridView_CurrentCellChanged(ByVal sender As Object, ByVal e As System.EventArgs) _
+                                                Handles DataGridView1.CurrentCellChanged, DataGridView2.CurrentCellChanged
+        If Type.GetType("Mono.Runtime") Is Nothing Then Exit Sub
+        Dim dgvGrid As DataGridView = CType(sender, DataGridView)
+        Dim intGrid As Integer = If(dgvGrid Is DataGridView1, 0, 1)
+        Dim intLeftRow As Integer = intCurrentRow(intGrid)
+        intCurrentRow(intGrid) = If(dgvGrid.CurrentCell Is Nothing, -1, dgvGrid.CurrentCell.RowIndex)
+        If intLeftRow >= 0 AndAlso intLeftRow <> intCurrentRow(intGrid) AndAlso intLeftRow < dgvGrid.Rows.Count Then
+            If intGrid = 0 Then
+                DataGridView1_RowValidated(sender, New DataGridViewCellEventArgs(0, intLeftRow))
+            Else
+                DataGridView2_RowValidated(sender, New DataGridViewCellEventArgs(0, intLeftRow))
+            End If
+        End If
+    End Sub
 End Class

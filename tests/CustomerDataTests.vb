@@ -1,0 +1,325 @@
+Imports System.ComponentModel
+
+''' <summary>The customer ledger's jobs, opened from the main window as a user opens it.</summary>
+Public Class CustomerDataTests
+    Inherits ProgramTest
+
+    Public Sub New()
+        Sql("INSERT INTO MTStaff (DisplayName, DisplayOrder) VALUES ('佐藤', 1), ('鈴木', 2)")
+        Sql("INSERT INTO MTRank (DisplayName, DisplayOrder) VALUES ('A', 1), ('B', 2)")
+        Sql("INSERT INTO MTEmailReception (DisplayName, DisplayOrder) VALUES ('受信する', 1)")
+        Sql("INSERT INTO MTContactMethod (DisplayName, DisplayOrder) VALUES ('電話', 1)")
+        Sql("INSERT INTO MTContactPlace (DisplayName, DisplayOrder) VALUES ('自宅', 1)")
+    End Sub
+
+    Private Sub SeedCustomers()
+        Sql("INSERT INTO CustomerData (ID, CustomerName, Furigana, Sex, Rank, SalesStaff, SendCheck, RegDate, OtherMemo) VALUES " &
+            "(1, '山田太郎', 'ヤマダタロウ', '男性', 'A', '鈴木', 1, '2026-03-01 00:00:00', 'メモ'), (2, '佐藤花子', NULL, '女性', 'B', '佐藤', 0, '2026-03-05 00:00:00', NULL), (3, '鈴木一郎', NULL, NULL, NULL, NULL, 0, NULL, NULL)")
+        Sql("INSERT INTO ComeRecord (RecID, ID, ComeDateTime, Place, NumberPerson, TotalPayment) VALUES (1, 1, '2026-05-01 19:00:00', '本店', 2, 1200), (2, 1, '2026-05-03 19:00:00', '支店', 3, 800)")
+        Sql("INSERT INTO OrderRecord (OrderID, ID, RecID, OrderClass, OrderDetail, Price, Amount) VALUES (1, 1, 1, 0, '刺身', 1000, 1), (2, 1, 2, 1, 'ビール', 500, 2)")
+    End Sub
+
+    ''' <summary>Opens the ledger from the main window's button, does the steps in it and closes it.</summary>
+    Private Function Ledger(ByVal steps As Action(Of CustomerData), ByVal ParamArray answers() As Action(Of Form)) As List(Of String)
+        Return Ui.Answer(Sub() Ui.Click(Forms.TopMenu.Button_CustomerDataOpen),
+                         {Ui.Use(Of CustomerData)(Sub(f)
+                                                      steps(f)
+                                                      If f.Visible Then f.Close()
+                                                  End Sub)}.Concat(answers).ToArray())
+    End Function
+
+    ''' <summary>Types into a grid cell as a person does: the cell clicked, the text typed and committed.</summary>
+    Private Shared Sub TypeInto(ByVal grid As DataGridView, ByVal row As Integer, ByVal column As Integer, ByVal text As String)
+        grid.CurrentCell = grid.Rows(row).Cells(column)
+        grid.BeginEdit(True)
+        grid.EditingControl.Text = text
+        grid.EndEdit()
+    End Sub
+
+    Private Shared Sub PressDelete(ByVal grid As DataGridView, ByVal row As Integer)
+        grid.ClearSelection()
+        grid.Rows(row).Selected = True
+        Ui.Raise(grid, "OnKeyUp", New KeyEventArgs(Keys.Delete))
+    End Sub
+
+    Private Shared Function Column(ByVal grid As DataGridView, ByVal index As Integer) As String()
+        Return grid.Rows.Cast(Of DataGridViewRow)().Where(Function(r) Not r.IsNewRow).Select(Function(r) CStr(r.Cells(index).FormattedValue)).ToArray()
+    End Function
+
+    <Fact>
+    Public Sub EmptyDatabaseGetsABlankCustomer()
+        FirstStart()
+        Ledger(Sub(f) Assert.Equal("1 / 1", f.lblNavLocation.Text))
+        Assert.Single(Sql("SELECT ID FROM CustomerData"))
+    End Sub
+
+    <Fact>
+    Public Sub LoadShowsCustomerListsVisitsOrdersAndTotal()
+        SeedCustomers()
+        FirstStart()
+        Ledger(Sub(f)
+                   Assert.Equal({"1", "1 / 3", "山田太郎", "ヤマダタロウ", "男性", "A", "鈴木", "メモ"}, {f.ID.Text, f.lblNavLocation.Text, f.CustomerName.Text, f.Furigana.Text, f.Sex.Text, f.Rank.Text, f.SalesStaff.Text, f.OtherMemo.Text})
+                   Assert.True(f.SendCheck.Checked)
+                   Assert.Equal(#3/1/2026#, f.RegDate.Value.Date)
+                   Assert.Equal({"佐藤", "鈴木"}, f.SalesStaff.Items.Cast(Of String)())
+                   Assert.Equal({"A", "B"}, f.Rank.Items.Cast(Of String)())
+                   Assert.Equal({"受信する", "電話", "自宅"}, {f.EmailReception.Items(0), f.ContactMethod.Items(0), f.ContactPlace.Items(0)})
+                   Assert.Equal({"支店", "本店"}, Column(f.DataGridView1, 1))
+                   Assert.Equal({"ビール"}, Column(f.DataGridView2, 1))
+                   Assert.Equal(True, f.DataGridView2.Rows(0).Cells(0).Value)
+                   Assert.Equal(2000L.ToString("C"), f.txtTotalPrice.Text)
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub EveryMoveSavesTheShownCustomer()
+        SeedCustomers()
+        FirstStart()
+        Dim names = Function() Sql("SELECT CustomerName FROM CustomerData ORDER BY ID").Select(Function(r) CStr(r(0))).ToArray()
+        Ledger(Sub(f)
+                   f.CustomerName.Text = "一"
+                   Ui.Click(f.btnNavNext)
+                   Assert.Equal({"2 / 3", "佐藤花子"}, {f.lblNavLocation.Text, f.CustomerName.Text})
+                   Assert.Empty(Column(f.DataGridView1, 1))
+                   f.CustomerName.Text = "二"
+                   Ui.Click(f.btnNavLast)
+                   Assert.Equal("3 / 3", f.lblNavLocation.Text)
+                   f.CustomerName.Text = "三"
+                   Ui.Click(f.btnNavPrev)
+                   Assert.Equal("2 / 3", f.lblNavLocation.Text)
+                   Assert.Equal({"一", "二", "三"}, names())
+                   Ui.Click(f.btnNavFirst)
+                   Assert.Equal({"1 / 3", "一"}, {f.lblNavLocation.Text, f.CustomerName.Text})
+                   Assert.Equal({"支店", "本店"}, Column(f.DataGridView1, 1))
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub EditsAreShownAgainAfterReopeningAndRestarting()
+        SeedCustomers()
+        FirstStart()
+        Ledger(Sub(f)
+                   f.Furigana.Text = "ヤマダ"
+                   f.Rank.Text = "B"
+                   f.SendTest.Checked = True
+                   f.RegDate.Value = #12/24/2025#
+                   f.BirthMonth.Text = "07"
+                   f.OtherMemo.Text = "一行目" & vbLf & "二行目"
+               End Sub)
+        Dim check As Action(Of CustomerData) = Sub(f)
+                                                   Assert.Equal({"ヤマダ", "B", "07", "一行目" & vbLf & "二行目"}, {f.Furigana.Text, f.Rank.Text, f.BirthMonth.Text, f.OtherMemo.Text})
+                                                   Assert.True(f.SendTest.Checked)
+                                                   Assert.Equal(#12/24/2025#, f.RegDate.Value.Date)
+                                               End Sub
+        Ledger(check)
+        Restart(TrialNotice)
+        Ledger(check)
+    End Sub
+
+    <Fact>
+    Public Sub AddsACustomer()
+        SeedCustomers()
+        FirstStart()
+        Ledger(Sub(f)
+                   Ui.Click(f.btnAdd)
+                   Assert.Equal({"4", "4 / 4", ""}, {f.ID.Text, f.lblNavLocation.Text, f.CustomerName.Text})
+               End Sub)
+        Assert.Equal(4, Sql("SELECT ID FROM CustomerData").Count)
+    End Sub
+
+    <Fact>
+    Public Sub DeletesAfterConfirmingAndClosesWhenNoneIsLeft()
+        SeedCustomers()
+        FirstStart()
+        Dim ids = Function() Sql("SELECT ID FROM CustomerData ORDER BY ID").Select(Function(r) CInt(r(0))).ToArray()
+        Dim closed As Boolean
+        Ledger(Sub(f)
+                   Ui.Click(f.btnDelete)
+                   Assert.Equal({1, 2, 3}, ids())
+                   Ui.Click(f.btnDelete)
+                   Assert.Equal({2, 3}, ids())
+                   Assert.Equal("2", f.ID.Text)
+                   f.mnuDelete.PerformClick()
+                   Assert.Equal({3}, ids())
+                   f.mnuDelete.PerformClick()
+                   Assert.Empty(ids())
+                   closed = Not f.Visible
+               End Sub, Ui.Reply(DialogResult.Cancel), Ui.Reply(DialogResult.OK), Ui.Reply(DialogResult.OK), Ui.Reply(DialogResult.OK))
+        Assert.True(closed)
+    End Sub
+
+    <Fact>
+    Public Sub VisitsAreAddedEditedAndDeleted()
+        SeedCustomers()
+        FirstStart()
+        Dim visits = Function() Sql("SELECT Place, NumberPerson, TotalPayment FROM ComeRecord WHERE ID=1 ORDER BY RecID").Select(Function(r) String.Join(",", r)).ToArray()
+        Ledger(Sub(f)
+                   Dim g = f.DataGridView1
+                   TypeInto(g, g.NewRowIndex, 1, "出前")
+                   Assert.Equal({"2", "0"}, {CStr(g.CurrentRow.Cells(2).Value), CStr(g.CurrentRow.Cells(3).Value)})
+                   Assert.True(Now - CDate(g.CurrentRow.Cells(0).Value) < TimeSpan.FromMinutes(1))
+                   g.CurrentCell = g.Rows(0).Cells(1)
+                   Assert.Equal({"本店,2,1200", "支店,3,800", "出前,2,0"}, visits())
+                   Assert.Equal({"出前", "支店", "本店"}, Column(g, 1))
+                   Assert.Equal(Today, f.UpdateDate.Value.Date)
+                   TypeInto(g, 2, 3, "1500")
+                   g.CurrentCell = g.Rows(0).Cells(1)
+                   Assert.Equal("本店,2,1500", visits()(0))
+                   Assert.Equal(2300L.ToString("C"), f.txtTotalPrice.Text)
+                   PressDelete(g, 0)
+                   Assert.Equal({"本店,2,1500", "支店,3,800"}, visits())
+                   Assert.Equal(2300L.ToString("C"), f.txtTotalPrice.Text)
+                   Assert.Equal(#5/3/2026#, f.UpdateDate.Value.Date)
+                   PressDelete(g, 0)
+                   Assert.Equal(1500L.ToString("C"), f.txtTotalPrice.Text)
+               End Sub, Ui.Reply(DialogResult.Yes), Ui.Reply(DialogResult.Yes))
+    End Sub
+
+    <Fact>
+    Public Sub OrdersOfTheSelectedVisitAreAddedEditedAndDeleted()
+        SeedCustomers()
+        FirstStart()
+        Dim orders = Function() Sql("SELECT RecID, OrderClass, OrderDetail, Price, Amount FROM OrderRecord ORDER BY OrderID").Select(Function(r) String.Join(",", r)).ToArray()
+        Ledger(Sub(f)
+                   Dim g = f.DataGridView2
+                   TypeInto(g, g.NewRowIndex, 1, "枝豆")
+                   g.CurrentCell = g.Rows(0).Cells(1)
+                   Assert.Equal({"1,False,刺身,1000,1", "2,True,ビール,500,2", "2,False,枝豆,0,1"}, orders())
+                   Assert.Equal({"ビール", "枝豆"}, Column(g, 1))
+                   TypeInto(g, 0, 2, "600")
+                   g.CurrentCell = g.Rows(1).Cells(1)
+                   Assert.Equal("2,True,ビール,600,2", orders()(1))
+                   PressDelete(g, 1)
+                   Assert.Equal({"ビール"}, Column(g, 1))
+                   f.DataGridView1.CurrentCell = f.DataGridView1.Rows(1).Cells(1)
+                   Assert.Equal({"刺身"}, Column(g, 1))
+               End Sub, Ui.Reply(DialogResult.Yes))
+        Assert.Equal(2, orders().Length)
+    End Sub
+
+    <Fact>
+    Public Sub MenuPickerChoicesBecomeOrdersOfTheVisit()
+        SeedCustomers()
+        Sql("INSERT INTO MTFoodMenu (FoodName, FoodPrice) VALUES ('刺身盛合せ', 1800), ('天ぷら', 900), ('寿司', 2000)")
+        Sql("INSERT INTO MTDrinkMenu (DrinkName, DrinkPrice) VALUES ('ビール', 500), ('日本酒', 700)")
+        FirstStart()
+        Ledger(Sub(f)
+                   Dim g = f.DataGridView2
+                   Ui.Raise(g, "OnCellDoubleClick", New DataGridViewCellEventArgs(1, g.NewRowIndex))
+                   Assert.Equal({"ビール", "刺身盛合せ", "寿司", "日本酒"}, Column(g, 1))
+               End Sub, Ui.Use(Of MenuList)(Sub(m)
+                                                m.dgvFoodMenu.Rows(0).Selected = True
+                                                m.dgvFoodMenu.Rows(2).Selected = True
+                                                m.dgvDrinkMenu.Rows(1).Selected = True
+                                                Ui.Click(m.OK_Button)
+                                            End Sub))
+        Assert.Equal({"2,False,刺身盛合せ,1800,1", "2,False,寿司,2000,1", "2,True,日本酒,700,1"},
+                     Sql("SELECT RecID, OrderClass, OrderDetail, Price, Amount FROM OrderRecord WHERE OrderID > 2 ORDER BY OrderID").Select(Function(r) String.Join(",", r)))
+    End Sub
+
+    ''' <summary>An answer for the list dialog that picks the rows with these items.</summary>
+    Private Shared Function Pick(ByVal ParamArray items() As String) As Action(Of Form)
+        Return Ui.Use(Of tasteList)(Sub(t)
+                                        t.dgvTasteList.ClearSelection()
+                                        For Each row As DataGridViewRow In t.dgvTasteList.Rows
+                                            If items.Contains(CStr(row.Cells(1).FormattedValue)) Then row.Cells(1).Selected = True
+                                        Next
+                                        Ui.Click(t.OK_Button)
+                                    End Sub)
+    End Function
+
+    <Fact>
+    Public Sub TasteButtonsAppendPickedItemsToTheirBoxes()
+        SeedCustomers()
+        Sql("INSERT INTO MTtastedrink (ItemName) VALUES ('ビール'), ('ワイン'), ('焼酎')")
+        Sql("INSERT INTO MTtastefood (ItemName) VALUES ('刺身'), ('納豆')")
+        FirstStart()
+        Ledger(Sub(f)
+                   f.FavoriteDrink.Text = "焼酎"
+                   For Each btn In {f.btnListOpen1, f.btnListOpen2, f.btnListOpen3, f.btnListOpen4}
+                       f.ActiveControl = btn
+                       Ui.Click(btn)
+                   Next
+                   Assert.Equal({"焼酎" & vbLf & "ビール" & vbLf & "ワイン", "焼酎", "刺身", "納豆"}, {f.FavoriteDrink.Text, f.HatefulDrink.Text, f.FavoriteFood.Text, f.HatefulFood.Text})
+               End Sub, Pick("ビール", "ワイン"), Pick("焼酎"), Pick("刺身"), Pick("納豆"))
+        Assert.Equal("焼酎" & vbLf & "ビール" & vbLf & "ワイン", Sql("SELECT FavoriteDrink FROM CustomerData WHERE ID=1").Single()(0).ToString().Replace(vbCr, ""))
+    End Sub
+
+    <Fact>
+    Public Sub TasteListItemsAreAddedRenamedAndDeleted()
+        SeedCustomers()
+        Sql("INSERT INTO MTtastedrink (ItemName) VALUES ('ビール'), ('ワイン')")
+        FirstStart()
+        Ledger(Sub(f)
+                   f.ActiveControl = f.btnListOpen1
+                   Ui.Click(f.btnListOpen1)
+               End Sub, Ui.Use(Of tasteList)(Sub(t)
+                                                 Dim g = t.dgvTasteList
+                                                 TypeInto(g, g.NewRowIndex, 1, "日本酒")
+                                                 TypeInto(g, 0, 1, "生ビール")
+                                                 PressDelete(g, 1)
+                                                 Assert.Equal({"生ビール", "日本酒"}, Column(g, 1))
+                                                 Ui.Click(t.Cancel_Button)
+                                             End Sub), Ui.Reply(DialogResult.Yes))
+        Assert.Equal({"生ビール", "日本酒"}, Sql("SELECT ItemName FROM MTtastedrink ORDER BY ID").Select(Function(r) CStr(r(0))))
+    End Sub
+
+    <Fact>
+    Public Sub MasterMenusEditTheirTablesAndReloadTheCombos()
+        SeedCustomers()
+        FirstStart()
+        Dim staff = Function() Sql("SELECT DisplayName FROM MTStaff ORDER BY ID").Select(Function(r) CStr(r(0))).ToArray()
+        Ledger(Sub(f)
+                   f.mnuStaff.PerformClick()
+                   Assert.Equal({"佐藤部長", "田中"}, staff())
+                   Assert.Equal({"田中", "佐藤部長"}, f.SalesStaff.Items.Cast(Of String)())
+                   For Each item In {(f.mnuRank, f.Rank), (f.mnuMailReceive, f.EmailReception), (f.mnuContactMethod, f.ContactMethod), (f.mnuContactPlace, f.ContactPlace)}
+                       item.Item1.PerformClick()
+                       Assert.Contains("追加", item.Item2.Items.Cast(Of String)())
+                   Next
+               End Sub, Ui.Use(Of Master)(Sub(m)
+                                              Assert.Equal("営業担当者マスタ", m.Text)
+                                              Dim g = m.dgvTasteList
+                                              TypeInto(g, g.NewRowIndex, 1, "田中")
+                                              TypeInto(g, 0, 1, "佐藤部長")
+                                              PressDelete(g, 1)
+                                              Ui.Click(m.OK_Button)
+                                          End Sub), Ui.Reply(DialogResult.Yes),
+                 Ui.Use(Of Master)(AddressOf AddEntry), Ui.Use(Of Master)(AddressOf AddEntry), Ui.Use(Of Master)(AddressOf AddEntry), Ui.Use(Of Master)(AddressOf AddEntry))
+    End Sub
+
+    Private Shared Sub AddEntry(ByVal m As Master)
+        TypeInto(m.dgvTasteList, m.dgvTasteList.NewRowIndex, 1, "追加")
+        Ui.Click(m.OK_Button)
+    End Sub
+
+    <Fact>
+    Public Sub NewComboTextIsOfferedForItsMasterTable()
+        SeedCustomers()
+        FirstStart()
+        Dim said = Ledger(Sub(f)
+                              f.SalesStaff.Text = "新人"
+                              Ui.Raise(f.SalesStaff, "OnValidating", New CancelEventArgs())
+                              Assert.Equal({"佐藤", "鈴木", "新人"}, f.SalesStaff.Items.Cast(Of String)())
+                              Assert.Equal(2, f.SalesStaff.SelectedIndex)
+                          End Sub, Ui.Reply(DialogResult.Yes))
+        Assert.StartsWith("ZALLALOR: マスタに無い項目が入力されました。", said(1))
+        Assert.Equal({"新人", "3"}, Sql("SELECT DisplayName, DisplayOrder FROM MTStaff WHERE ID=3").Single().Select(Function(v) v.ToString()))
+        Assert.Equal("新人", Sql("SELECT SalesStaff FROM CustomerData WHERE ID=1").Single()(0))
+    End Sub
+
+    <Fact>
+    Public Sub HelpGoesToTheOpenerAndCloseSaves()
+        SeedCustomers()
+        Dim opened = Opener()
+        FirstStart()
+        Ledger(Sub(f)
+                   f.mnuHelp.PerformClick()
+                   f.CustomerName.Text = "閉じる前"
+                   Ui.Click(f.btnClose)
+                   Assert.False(f.Visible)
+               End Sub)
+        Assert.EndsWith("/ZALLALOR.chm", Written(opened, 1).Single())
+        Assert.Equal("閉じる前", Sql("SELECT CustomerName FROM CustomerData WHERE ID=1").Single()(0))
+    End Sub
+End Class
