@@ -465,6 +465,9 @@ Partial Public Class CustomerData
             End If
 
             'データセットに該当データのみ読み込み
+            ' Under Mono a grid whose new row was current keeps adding rows through the refill and
+            ' hides its last row, unless it is unbound first; it is bound again below.
+            DataGridView1.DataSource = Nothing
             dtSetSub.Clear()
             ' The column order in this SELECT fixes the grid indexes styled below (0 = date
             ' through 6 = RecID). It also fixes Item(6) here and Cells(6) in ReDataSetSub2, so
@@ -544,6 +547,7 @@ Partial Public Class CustomerData
                 lngRID = dtSetSub.Tables("ComeRec").Rows(0).Item(6)
             End If
 
+            DataGridView2.DataSource = Nothing
             dtSetSub2.Clear()
             dtAdpSub2 = New OleDbDataAdapter("SELECT OrderClass,OrderDetail,Price,Amount,RecMemo,RecID,OrderID FROM OrderRecord WHERE RecID= " & lngRID & " ORDER BY OrderID ASC", Conn)
             dtAdpSub2.Fill(dtSetSub2, "OrderRec")

@@ -149,19 +149,23 @@ Partial Public Class CustomerData
 
         ' An empty column 5 marks a row that has not been saved yet, so only such rows get
         ' defaults. Each assignment below raises this event again. The empty checks make the
-        ' nested calls stop once all three cells are filled.
-        If Me.DataGridView1.CurrentRow.Cells(5).Value.ToString = "" Then
-            If Me.DataGridView1.CurrentRow.Cells(0).Value.ToString = "" Then
+        ' nested calls stop once all three cells are filled. Under Mono a row still being added
+        ' reads as Nothing whatever it holds, so the cells are read as they show, and the nested
+        ' calls are held off while the row is filled.
+        If Convert.ToString(Me.DataGridView1.CurrentRow.Cells(5).EditedFormattedValue) = "" Then
+            flgEntryCheck = True
+            If Convert.ToString(Me.DataGridView1.CurrentRow.Cells(0).EditedFormattedValue) = "" Then
                 Me.DataGridView1.CurrentRow.Cells(0).Value = Date.Now
             End If
 
-            If Me.DataGridView1.CurrentRow.Cells(2).Value.ToString = "" Then
+            If Convert.ToString(Me.DataGridView1.CurrentRow.Cells(2).EditedFormattedValue) = "" Then
                 Me.DataGridView1.CurrentRow.Cells(2).Value = 2
             End If
 
-            If Me.DataGridView1.CurrentRow.Cells(3).Value.ToString = "" Then
+            If Convert.ToString(Me.DataGridView1.CurrentRow.Cells(3).EditedFormattedValue) = "" Then
                 Me.DataGridView1.CurrentRow.Cells(3).Value = 0
             End If
+            flgEntryCheck = False
 
         End If
     End Sub
@@ -171,18 +175,20 @@ Partial Public Class CustomerData
         If flgEntryCheck = True Then Exit Sub
 
         ' Same rule as DataGridView1, but the defaults here are False, 0 and 1.
-        If Me.DataGridView2.CurrentRow.Cells(5).Value.ToString = "" Then
-            If Me.DataGridView2.CurrentRow.Cells(0).Value.ToString = "" Then
+        If Convert.ToString(Me.DataGridView2.CurrentRow.Cells(5).EditedFormattedValue) = "" Then
+            flgEntryCheck = True
+            If Convert.ToString(Me.DataGridView2.CurrentRow.Cells(0).EditedFormattedValue) = "" Then
                 Me.DataGridView2.CurrentRow.Cells(0).Value = False
             End If
 
-            If Me.DataGridView2.CurrentRow.Cells(2).Value.ToString = "" Then
+            If Convert.ToString(Me.DataGridView2.CurrentRow.Cells(2).EditedFormattedValue) = "" Then
                 Me.DataGridView2.CurrentRow.Cells(2).Value = 0
             End If
 
-            If Me.DataGridView2.CurrentRow.Cells(3).Value.ToString = "" Then
+            If Convert.ToString(Me.DataGridView2.CurrentRow.Cells(3).EditedFormattedValue) = "" Then
                 Me.DataGridView2.CurrentRow.Cells(3).Value = 1
             End If
+            flgEntryCheck = False
             Exit Sub
         End If
     End Sub
@@ -603,6 +609,8 @@ Partial Public Class CustomerData
         Dim intLeftRow As Integer = intCurrentRow(intGrid)
         intCurrentRow(intGrid) = If(dgvGrid.CurrentCell Is Nothing, -1, dgvGrid.CurrentCell.RowIndex)
         If intLeftRow >= 0 AndAlso intLeftRow <> intCurrentRow(intGrid) AndAlso intLeftRow < dgvGrid.Rows.Count Then
+            ' A row that was being added is put into the table first, as .NET does before RowValidated.
+            Me.BindingContext(dgvGrid.DataSource).EndCurrentEdit()
             If intGrid = 0 Then
                 DataGridView1_RowValidated(sender, New DataGridViewCellEventArgs(0, intLeftRow))
             Else

@@ -100,8 +100,8 @@ Public Class tasteList
         'レコードの内容が変わったらトリガが発動
         If CBool(flgEntryCheck) Then Exit Sub
         ' An empty ID means the row has no database record yet, so the edit becomes an INSERT
-        ' instead of an UPDATE.
-        If dgvTasteList.CurrentRow.Cells(0).Value.ToString = "" Then
+        ' instead of an UPDATE. Under Mono a row being added holds Nothing rather than DBNull.
+        If Convert.ToString(dgvTasteList.CurrentRow.Cells(0).Value) = "" Then
             Call DataGridViewRowAdd()
             Exit Sub
         End If
@@ -135,7 +135,8 @@ Public Class tasteList
     ' レコード追加時のトリガ
     Private Sub DataGridViewRowAdd()
 
-        If dgvTasteList.CurrentCell.Value.ToString = "" Then
+        ' The cell is read as it shows: under Mono a row still being added reads as Nothing.
+        If Convert.ToString(dgvTasteList.CurrentCell.EditedFormattedValue) = "" Then
             Exit Sub
         End If
 
@@ -155,11 +156,11 @@ Public Class tasteList
             Dim sysCmd As OleDb.OleDbCommand
             strSql = "INSERT INTO " & strTableName & "(" & strTmp & ") VALUES (?)"
             sysCmd = New OleDb.OleDbCommand(strSql, Conn)
-            sysCmd.Parameters.AddWithValue("@Value", dgvTasteList.CurrentCell.Value.ToString)
+            sysCmd.Parameters.AddWithValue("@Value", dgvTasteList.CurrentCell.EditedFormattedValue.ToString)
             sysCmd.ExecuteNonQuery()
             ' Refilling brings in the ID the database assigned; otherwise the row keeps an empty
-            ' ID and the next edit inserts it again.
-            ReDataSetSub()
+            ' ID and the next edit inserts it again. It waits until the current cell moves on.
+            blnReDataSet = True
 
         Catch ex As Exception ' エラー処理
             MessageBox.Show("レコードの追加に失敗しました。", "ZALLALOR", MessageBoxButtons.OK, MessageBoxIcon.Hand)
@@ -213,6 +214,19 @@ Public Class tasteList
                 End If
         End Select
 
+    End Sub
+
+    ' Mono's grid fails when its rows are replaced while an edit ends, and when the row just
+    ' added is still pending as it starts the next one. So once the current cell has moved on,
+    ' the added row is put into the table, and the refill follows when the grid is done.
+    Private blnReDataSet As Boolean
+
+    Private Sub dgvTasteList_CurrentCellChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles dgvTasteList.CurrentCellChanged
+        If blnReDataSet Then
+            blnReDataSet = False
+            Me.BindingContext(dgvTasteList.DataSource).EndCurrentEdit()
+            BeginInvoke(New MethodInvoker(AddressOf ReDataSetSub))
+        End If
     End Sub
 
     Public Sub ReDataSetSub()

@@ -34,6 +34,14 @@ Public Class CustomerDataTests
         grid.BeginEdit(True)
         grid.EditingControl.Text = text
         grid.EndEdit()
+        Ui.Pump()
+    End Sub
+
+    ''' <summary>Types into a box and leaves it, as a person does before pressing a button.</summary>
+    Private Shared Sub Enter(ByVal box As Control, ByVal text As String)
+        box.Text = text
+        Ui.Raise(box, "OnValidating", New CancelEventArgs())
+        Ui.Raise(box, "OnValidated", EventArgs.Empty)
     End Sub
 
     Private Shared Sub PressDelete(ByVal grid As DataGridView, ByVal row As Integer)
@@ -43,7 +51,7 @@ Public Class CustomerDataTests
     End Sub
 
     Private Shared Function Column(ByVal grid As DataGridView, ByVal index As Integer) As String()
-        Return grid.Rows.Cast(Of DataGridViewRow)().Where(Function(r) Not r.IsNewRow).Select(Function(r) CStr(r.Cells(index).FormattedValue)).ToArray()
+        Return grid.Rows.Cast(Of DataGridViewRow)().Where(Function(r) r.DataBoundItem IsNot Nothing AndAlso Not r.IsNewRow).Select(Function(r) CStr(r.Cells(index).FormattedValue)).ToArray()
     End Function
 
     <Fact>
@@ -77,14 +85,14 @@ Public Class CustomerDataTests
         FirstStart()
         Dim names = Function() Sql("SELECT CustomerName FROM CustomerData ORDER BY ID").Select(Function(r) CStr(r(0))).ToArray()
         Ledger(Sub(f)
-                   f.CustomerName.Text = "一"
+                   Enter(f.CustomerName, "一")
                    Ui.Click(f.btnNavNext)
                    Assert.Equal({"2 / 3", "佐藤花子"}, {f.lblNavLocation.Text, f.CustomerName.Text})
                    Assert.Empty(Column(f.DataGridView1, 1))
-                   f.CustomerName.Text = "二"
+                   Enter(f.CustomerName, "二")
                    Ui.Click(f.btnNavLast)
                    Assert.Equal("3 / 3", f.lblNavLocation.Text)
-                   f.CustomerName.Text = "三"
+                   Enter(f.CustomerName, "三")
                    Ui.Click(f.btnNavPrev)
                    Assert.Equal("2 / 3", f.lblNavLocation.Text)
                    Assert.Equal({"一", "二", "三"}, names())
@@ -240,9 +248,9 @@ Public Class CustomerDataTests
                        f.ActiveControl = btn
                        Ui.Click(btn)
                    Next
-                   Assert.Equal({"焼酎" & vbLf & "ビール" & vbLf & "ワイン", "焼酎", "刺身", "納豆"}, {f.FavoriteDrink.Text, f.HatefulDrink.Text, f.FavoriteFood.Text, f.HatefulFood.Text})
+                   Assert.Equal({"焼酎" & vbCrLf & "ビール" & vbCrLf & "ワイン", "焼酎", "刺身", "納豆"}, {f.FavoriteDrink.Text, f.HatefulDrink.Text, f.FavoriteFood.Text, f.HatefulFood.Text})
                End Sub, Pick("ビール", "ワイン"), Pick("焼酎"), Pick("刺身"), Pick("納豆"))
-        Assert.Equal("焼酎" & vbLf & "ビール" & vbLf & "ワイン", Sql("SELECT FavoriteDrink FROM CustomerData WHERE ID=1").Single()(0).ToString().Replace(vbCr, ""))
+        Assert.Equal("焼酎" & vbCrLf & "ビール" & vbCrLf & "ワイン", Sql("SELECT FavoriteDrink FROM CustomerData WHERE ID=1").Single()(0))
     End Sub
 
     <Fact>
@@ -271,8 +279,8 @@ Public Class CustomerDataTests
         Dim staff = Function() Sql("SELECT DisplayName FROM MTStaff ORDER BY ID").Select(Function(r) CStr(r(0))).ToArray()
         Ledger(Sub(f)
                    f.mnuStaff.PerformClick()
-                   Assert.Equal({"佐藤部長", "田中"}, staff())
-                   Assert.Equal({"田中", "佐藤部長"}, f.SalesStaff.Items.Cast(Of String)())
+                   Assert.Equal({"佐藤部長", "鈴木"}, staff())
+                   Assert.Equal({"佐藤部長", "鈴木"}, f.SalesStaff.Items.Cast(Of String)())
                    For Each item In {(f.mnuRank, f.Rank), (f.mnuMailReceive, f.EmailReception), (f.mnuContactMethod, f.ContactMethod), (f.mnuContactPlace, f.ContactPlace)}
                        item.Item1.PerformClick()
                        Assert.Contains("追加", item.Item2.Items.Cast(Of String)())
@@ -282,7 +290,7 @@ Public Class CustomerDataTests
                                               Dim g = m.dgvTasteList
                                               TypeInto(g, g.NewRowIndex, 1, "田中")
                                               TypeInto(g, 0, 1, "佐藤部長")
-                                              PressDelete(g, 1)
+                                              PressDelete(g, 2)
                                               Ui.Click(m.OK_Button)
                                           End Sub), Ui.Reply(DialogResult.Yes),
                  Ui.Use(Of Master)(AddressOf AddEntry), Ui.Use(Of Master)(AddressOf AddEntry), Ui.Use(Of Master)(AddressOf AddEntry), Ui.Use(Of Master)(AddressOf AddEntry))

@@ -111,7 +111,10 @@ Module Ui
 
     ''' <summary>An answer that does what a person does in the window, then leaves it to close.</summary>
     Public Function Use(Of T As Form)(ByVal steps As Action(Of T)) As Action(Of Form)
-        Return Sub(f) steps(DirectCast(f, T))
+        Return Sub(f)
+                   Pump()
+                   steps(DirectCast(f, T))
+               End Sub
     End Function
 
     Public Function AllControls(ByVal parent As Control) As IEnumerable(Of Control)
