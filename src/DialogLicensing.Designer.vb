@@ -70,7 +70,7 @@ Partial Class DialogLicensing
         Me.AcceptButton = Me.Accept_Button
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 12.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
-        Me.ClientSize = New System.Drawing.Size(484, 300)
+        Me.ClientSize = New System.Drawing.Size(484, 312)
         Me.ControlBox = False
         Me.Controls.Add(Me.Decline_Button)
         Me.Controls.Add(Me.Accept_Button)
