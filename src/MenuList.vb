@@ -7,12 +7,11 @@ Public Class MenuList
      strMDBFileName & ";Jet OLEDB:Database Password=" & strMDBPasswd & ";"
     Private Conn As New OleDbConnection(strCnString)
     Private dtSet As New DataSet("Menu")
-    ' True when the caller's order row is its new-row placeholder.
-    Private blnNewRow As Boolean
 
+    ''' <summary>isNewRow tells whether the caller's order row is its new-row placeholder; the
+    ''' choice is the same either way.</summary>
     Public Sub New(ByVal isNewRow As Boolean)
         InitializeComponent()
-        blnNewRow = isNewRow
     End Sub
 
     ''' <summary>
