@@ -140,6 +140,10 @@ Partial Public Class CustomerData
                         "DisplayName", "DisplayName", "DisplayOrder", ContactPlace)
 
         '履歴テーブルをバインディング
+        ' The grids are still bound when the ledger is shown again, so they are unbound before
+        ' their tables are refilled (see RefillGrid).
+        UnbindGrid(DataGridView1)
+        UnbindGrid(DataGridView2)
         dtSetSub.Clear()
         ' This unfiltered load of all visits is replaced later in Load by the per-customer query
         ' in dtSet_PositionChanged.
@@ -224,6 +228,9 @@ Partial Public Class CustomerData
         dtSet.Clear()
         dtAdp = New OleDbDataAdapter("SELECT * FROM CustomerData", Conn)
         dtAdp.Fill(dtSet, "Customer")
+        ' Under Mono a bound box keeps its text when its table is emptied, so the ID is cleared for
+        ' an empty ID to mean, as it does in .NET, that there is no customer.
+        If dtSet.Tables("Customer").Rows.Count = 0 Then ID.Text = ""
     End Sub
 
     '-------------------------------------------------------------------------------
@@ -234,9 +241,8 @@ Partial Public Class CustomerData
         If ID.Text = "" Then Exit Sub
 
         'フォームのテーブルの更新
-        dtSetSub.Clear()
         dtAdpSub = New OleDbDataAdapter("SELECT ComeDateTime,Place,NumberPerson,TotalPayment,RecMemo,ID,RecID FROM ComeRecord WHERE ID=" & Integer.Parse(ID.Text) & " ORDER BY ComeDateTime DESC,ID ASC", Conn)
-        dtAdpSub.Fill(dtSetSub, "ComeRec")
+        RefillGrid(DataGridView1, dtSetSub, dtAdpSub, "ComeRec")
 
         'ここからその他の処理
         DataGridView1.AllowUserToDeleteRows = False
@@ -252,6 +258,30 @@ Partial Public Class CustomerData
             UpdateDate.Value = DataGridView1(0, 0).Value
         End If
 
+    End Sub
+
+    '-------------------------------------------------------------------------------
+    ' Refills the table that a grid shows. Under Mono a grid that stays bound through a refill
+    ' follows it row by row onto its new row, where it starts adding a row, and loses rows and
+    ' its current row; so the grid is unbound while its table is refilled, then bound again.
+    '-------------------------------------------------------------------------------
+    Private Sub RefillGrid(ByVal dgvGrid As DataGridView, ByVal dtsSet As DataSet, ByVal dtaAdp As OleDbDataAdapter, ByVal strTable As String)
+        UnbindGrid(dgvGrid)
+        dtsSet.Clear()
+        dtaAdp.Fill(dtsSet, strTable)
+        dgvGrid.DataSource = dtsSet.Tables(strTable)
+    End Sub
+
+    ' The row that unbinding moves the current cell from is not validated, as .NET does not
+    ' validate it when the rows go.
+    Private Sub UnbindGrid(ByVal dgvGrid As DataGridView)
+        Dim blnWasValidating As Boolean = blnRowValidating
+        blnRowValidating = True
+        Try
+            dgvGrid.DataSource = Nothing
+        Finally
+            blnRowValidating = blnWasValidating
+        End Try
     End Sub
 
     '-------------------------------------------------------------------------------
@@ -273,10 +303,9 @@ Partial Public Class CustomerData
             intRID = DataGridView1.CurrentRow.Cells(6).Value.ToString
         End If
 
-        dtSetSub2.Clear()
         ' Only the orders of the selected visit are loaded.
         dtAdpSub2 = New OleDbDataAdapter("SELECT OrderClass,OrderDetail,Price,Amount,RecMemo,RecID,OrderID FROM OrderRecord WHERE RecID=" & intRID & " ORDER BY OrderID ASC", Conn)
-        dtAdpSub2.Fill(dtSetSub2, "OrderRec")
+        RefillGrid(DataGridView2, dtSetSub2, dtAdpSub2, "OrderRec")
 
         'ここからその他の処理
         DataGridView2.AllowUserToDeleteRows = False
@@ -465,18 +494,13 @@ Partial Public Class CustomerData
             End If
 
             'データセットに該当データのみ読み込み
-            ' Under Mono a grid whose new row was current keeps adding rows through the refill and
-            ' hides its last row, unless it is unbound first; it is bound again below.
-            DataGridView1.DataSource = Nothing
-            dtSetSub.Clear()
             ' The column order in this SELECT fixes the grid indexes styled below (0 = date
             ' through 6 = RecID). It also fixes Item(6) here and Cells(6) in ReDataSetSub2, so
             ' they must change together.
             dtAdpSub = New OleDbDataAdapter("SELECT ComeDateTime,Place,NumberPerson,TotalPayment,RecMemo,ID,RecID FROM ComeRecord WHERE ID=" & TargetID & " ORDER BY ComeDateTime DESC,ID ASC", Conn)
-            dtAdpSub.Fill(dtSetSub, "ComeRec")
 
             'DataGridView1をデフォルトビュー以外非表示になったDataSetにバインド
-            DataGridView1.DataSource = dtSetSub.Tables("ComeRec")
+            RefillGrid(DataGridView1, dtSetSub, dtAdpSub, "ComeRec")
 
             'ここからその他の処理
             'セルのプロパティ設定
@@ -547,13 +571,10 @@ Partial Public Class CustomerData
                 lngRID = dtSetSub.Tables("ComeRec").Rows(0).Item(6)
             End If
 
-            DataGridView2.DataSource = Nothing
-            dtSetSub2.Clear()
             dtAdpSub2 = New OleDbDataAdapter("SELECT OrderClass,OrderDetail,Price,Amount,RecMemo,RecID,OrderID FROM OrderRecord WHERE RecID= " & lngRID & " ORDER BY OrderID ASC", Conn)
-            dtAdpSub2.Fill(dtSetSub2, "OrderRec")
 
             'DataGridView2をデフォルトビュー以外非表示になったDataSetにバインド
-            DataGridView2.DataSource = dtSetSub2.Tables("OrderRec")
+            RefillGrid(DataGridView2, dtSetSub2, dtAdpSub2, "OrderRec")
 
             'ここからその他の処理
             'セルのプロパティ設定

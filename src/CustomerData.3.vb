@@ -598,8 +598,11 @@ Partial Public Class CustomerData
     End Sub
 
     ' Mono's DataGridView never raises RowValidated. There the row that was left is validated once
-    ' the current cell has moved to another row, when the row's edit has been committed.
+    ' the current cell has moved to another row, when the row's edit has been committed. As in
+    ' .NET, no row is validated from within the validation of another or through a refill
+    ' (RefillGrid).
     Private intCurrentRow() As Integer = {-1, -1}
+    Private blnRowValidating As Boolean
 
     Private Sub DataGridView_CurrentCellChanged(ByVal sender As Object, ByVal e As System.EventArgs) _
                                                 Handles DataGridView1.CurrentCellChanged, DataGridView2.CurrentCellChanged
@@ -608,14 +611,26 @@ Partial Public Class CustomerData
         Dim intGrid As Integer = If(dgvGrid Is DataGridView1, 0, 1)
         Dim intLeftRow As Integer = intCurrentRow(intGrid)
         intCurrentRow(intGrid) = If(dgvGrid.CurrentCell Is Nothing, -1, dgvGrid.CurrentCell.RowIndex)
-        If intLeftRow >= 0 AndAlso intLeftRow <> intCurrentRow(intGrid) AndAlso intLeftRow < dgvGrid.Rows.Count Then
-            ' A row that was being added is put into the table first, as .NET does before RowValidated.
-            Me.BindingContext(dgvGrid.DataSource).EndCurrentEdit()
-            If intGrid = 0 Then
-                DataGridView1_RowValidated(sender, New DataGridViewCellEventArgs(0, intLeftRow))
-            Else
-                DataGridView2_RowValidated(sender, New DataGridViewCellEventArgs(0, intLeftRow))
+        If Not blnRowValidating AndAlso intLeftRow >= 0 AndAlso intLeftRow <> intCurrentRow(intGrid) AndAlso intLeftRow < dgvGrid.Rows.Count Then
+            ' Mono adds a row to the table whenever the new row is entered; left with nothing in it,
+            ' it is taken back rather than saved.
+            Dim drvLeft As DataRowView = TryCast(dgvGrid.Rows(intLeftRow).DataBoundItem, DataRowView)
+            If drvLeft IsNot Nothing AndAlso drvLeft.Row.ItemArray.All(Function(v) v Is DBNull.Value) Then
+                drvLeft.Delete()
+                Exit Sub
             End If
+            blnRowValidating = True
+            Try
+                ' A row that was being added is put into the table first, as .NET does before RowValidated.
+                If drvLeft IsNot Nothing AndAlso drvLeft.IsNew Then drvLeft.EndEdit()
+                If intGrid = 0 Then
+                    DataGridView1_RowValidated(sender, New DataGridViewCellEventArgs(0, intLeftRow))
+                Else
+                    DataGridView2_RowValidated(sender, New DataGridViewCellEventArgs(0, intLeftRow))
+                End If
+            Finally
+                blnRowValidating = False
+            End Try
         End If
     End Sub
 End Class

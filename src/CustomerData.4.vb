@@ -204,17 +204,15 @@ Partial Public Class CustomerData
 
         'データグリッドビューのキー項目をセット
         If DataGridView1.Rows(e.RowIndex).IsNewRow = False Then
-            If DataGridView1.Rows(e.RowIndex).Cells(6).Value.ToString <> "" Then
+            If Convert.ToString(DataGridView1.Rows(e.RowIndex).Cells(6).Value) <> "" Then
                 lngRecID = DataGridView1.Rows(e.RowIndex).Cells(6).Value
             End If
         End If
 
         Try
             'データビュー、データアダプタの再定義
-            dtSetSub2.Clear()           'サブサブデータセットをクリア
             dtAdpSub2 = New OleDbDataAdapter("SELECT OrderClass,OrderDetail,Price,Amount,RecMemo,RecID,OrderID FROM OrderRecord WHERE RecID=" & lngRecID & " ORDER BY OrderID ASC", Conn)
-            dtAdpSub2.Fill(dtSetSub2, "OrderRec")
-            DataGridView2.DataSource = dtSetSub2.Tables("OrderRec") '受注記録テーブル（一番下のデータグリッドビュー（DataGridView2）に設定）
+            RefillGrid(DataGridView2, dtSetSub2, dtAdpSub2, "OrderRec") '受注記録テーブル（一番下のデータグリッドビュー（DataGridView2）に設定）
 
         Catch ex As Exception
             If ex.InnerException IsNot Nothing Then MessageBox.Show(ex.InnerException.ToString)

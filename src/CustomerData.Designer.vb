@@ -127,8 +127,8 @@ Partial Class CustomerData
         Me.Label_Record = New System.Windows.Forms.Label
         Me.PanelDetail = New System.Windows.Forms.Panel
         Me.SplitContainer1 = New System.Windows.Forms.SplitContainer
-        Me.DataGridView1 = New System.Windows.Forms.DataGridView
-        Me.DataGridView2 = New System.Windows.Forms.DataGridView
+        Me.DataGridView1 = New LedgerGrid
+        Me.DataGridView2 = New LedgerGrid
         Me.FontDialog1 = New System.Windows.Forms.FontDialog
         Me.mnuHelpFile = New System.Windows.Forms.ToolStripMenuItem
         Me.mnuVersion = New System.Windows.Forms.ToolStripMenuItem

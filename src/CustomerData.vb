@@ -49,6 +49,8 @@ Partial Public Class CustomerData
     ''' </summary>
     Public Sub New()
         InitializeComponent()
+        KeepGridColumns(DataGridView1)
+        KeepGridColumns(DataGridView2)
     End Sub
 
     'Form overrides dispose to clean up the component list.

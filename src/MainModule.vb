@@ -44,4 +44,22 @@ Module MainModule
 		Return Process.Start("xdg-open", """" & Target.Replace("\"c, "/"c) & """")
 	End Function
 
+	''' <summary>
+	''' Mono's DataGridView makes its generated columns anew whenever DataSource changes, where .NET
+	''' keeps those that the new source also has. So that the headers, widths, formats and hidden
+	''' columns set on a grid stay, each new column takes them on from the column it replaces.
+	''' </summary>
+	Public Sub KeepGridColumns(ByVal dgvGrid As DataGridView)
+		Dim colReplaced As New Dictionary(Of String, DataGridViewColumn)
+		AddHandler dgvGrid.ColumnRemoved, Sub(sender, e) colReplaced(e.Column.DataPropertyName) = e.Column
+		AddHandler dgvGrid.ColumnAdded, Sub(sender, e)
+											Dim colOld As DataGridViewColumn = Nothing
+											If Not colReplaced.TryGetValue(e.Column.DataPropertyName, colOld) Then Exit Sub
+											e.Column.HeaderText = colOld.HeaderText
+											e.Column.Width = colOld.Width
+											e.Column.DefaultCellStyle = colOld.DefaultCellStyle
+											e.Column.Visible = colOld.Visible
+										End Sub
+	End Sub
+
 End Module

@@ -15,6 +15,11 @@ Public Class TopMenu
     ''' </summary>
     Dim objMutex As Mutex
     ''' <summary>
+    ''' Under Mono a named mutex is not shared between processes, so there a lock on a file of the
+    ''' user's stands for it. The system frees the lock when the process ends.
+    ''' </summary>
+    Dim objMutexFile As FileStream
+    ''' <summary>
     ''' Holds the single table "CustomerList". Every search and Show All is a DataView over this
     ''' table, so filtering never queries the database again.
     ''' </summary>
@@ -42,6 +47,7 @@ Public Class TopMenu
     Private Sub TopMenu_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
         ' Releases the single-instance mutex before the window position is saved.
         objMutex.Close()
+        If objMutexFile IsNot Nothing Then objMutexFile.Close()
         ' Stored as "state,x,y,width,height", with state as its FormWindowState number; for
         ' example "0,-4,-4,1032,746". TopMenu_Load splits it on commas in the same order.
         Dim strWinPosValue As String = CStr(Me.WindowState) & "," & CStr(Me.Location.X) & "," & CStr(Me.Location.Y) & "," & CStr(Me.Size.Width) & "," & CStr(Me.Size.Height)
@@ -55,7 +61,7 @@ Public Class TopMenu
 
         ' Waits zero milliseconds, so the check never blocks. False means another instance owns
         ' the mutex.
-        If objMutex.WaitOne(0, False) = False Then
+        If objMutex.WaitOne(0, False) = False OrElse Not LockMutexFile() Then
             MessageBox.Show("ZALLALORは既に起動しているので二重に起動することはできません。", "ZALLALOR", MessageBoxButtons.OK, MessageBoxIcon.Stop)
             End
         End If
@@ -179,6 +185,7 @@ Public Class TopMenu
         End If
 
         ClassRegistry.getMasterValue()
+        KeepGridColumns(DataGridView)
         TopMenuDataSet()
 
         ' Indexes 0 to 12 follow the column order of the SELECT in TopMenuDataSet. Reordering that
@@ -230,6 +237,20 @@ Public Class TopMenu
         SearchColumn.Items.Add("更新日")
 
     End Sub
+
+    ''' <summary>Takes the lock that stands for the named mutex under Mono; False when another process holds it.</summary>
+    Private Function LockMutexFile() As Boolean
+        If Type.GetType("Mono.Runtime") Is Nothing Then Return True
+        Dim strDir As String = Environment.GetFolderPath(Environment.SpecialFolder.LocalApplicationData)
+        Directory.CreateDirectory(strDir)
+        objMutexFile = New FileStream(Path.Combine(strDir, "ZALLALOR.lock"), FileMode.OpenOrCreate, FileAccess.ReadWrite, FileShare.ReadWrite)
+        Try
+            objMutexFile.Lock(0, 1)
+            Return True
+        Catch ex As IOException
+            Return False
+        End Try
+    End Function
 
     ''' <summary>
     ''' Fills "CustomerList" and binds it to the grid. Fill opens and closes the connection itself.
@@ -336,6 +357,18 @@ Public Class TopMenu
         lngOpenFormID = DataGridView.CurrentRow.Cells(0).Value.ToString()
         CustomerData.ShowDialog()
         TopMenu_Activated(Me, EventArgs.Empty)
+    End Sub
+
+    ''' <summary>
+    ''' Mono's DataGridView raises no RowHeaderMouseClick and leaves the current row where it was,
+    ''' so there a click on a row header makes that row current and is handed on as .NET does.
+    ''' </summary>
+    Private Sub DataGridView_MouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles DataGridView.MouseClick
+        If Type.GetType("Mono.Runtime") Is Nothing Then Exit Sub
+        Dim hit = DataGridView.HitTest(e.X, e.Y)
+        If hit.Type <> DataGridViewHitTestType.RowHeader Then Exit Sub
+        DataGridView.CurrentCell = DataGridView.Rows(hit.RowIndex).Cells(0)
+        DataGridView_RowHeaderMouseClick(sender, New DataGridViewCellMouseEventArgs(-1, hit.RowIndex, e.X, e.Y, e))
     End Sub
 
     Private Sub SearchButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SearchButton.Click

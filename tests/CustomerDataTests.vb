@@ -28,12 +28,12 @@ Public Class CustomerDataTests
                                                   End Sub)}.Concat(answers).ToArray())
     End Function
 
-    ''' <summary>Types into a grid cell as a person does: the cell clicked, the text typed and committed.</summary>
+    ''' <summary>Types into a grid cell as a person does: the cell clicked, the text typed and Enter pressed.</summary>
     Private Shared Sub TypeInto(ByVal grid As DataGridView, ByVal row As Integer, ByVal column As Integer, ByVal text As String)
         grid.CurrentCell = grid.Rows(row).Cells(column)
         grid.BeginEdit(True)
         grid.EditingControl.Text = text
-        grid.EndEdit()
+        grid.GetType().GetMethod("ProcessDialogKey", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(grid, {Keys.Enter})
         Ui.Pump()
     End Sub
 
@@ -124,36 +124,56 @@ Public Class CustomerDataTests
         Ledger(check)
     End Sub
 
+    ''' <summary>Customer 1 as the ledger shows it: its visits, newest first, and their total.</summary>
+    Private Shared Sub AssertFirstCustomer(ByVal f As CustomerData, ByVal count As Integer)
+        Assert.Equal({"1 / " & count, "山田太郎"}, {f.lblNavLocation.Text, f.CustomerName.Text})
+        Assert.Equal({"支店", "本店"}, Column(f.DataGridView1, 1))
+        Assert.Equal(2000L.ToString("C"), f.txtTotalPrice.Text)
+    End Sub
+
     <Fact>
     Public Sub AddsACustomer()
         SeedCustomers()
         FirstStart()
+        ' Added from customer 3, who has no visits, after customer 1, who has.
         Ledger(Sub(f)
+                   Ui.Click(f.btnNavLast)
                    Ui.Click(f.btnAdd)
                    Assert.Equal({"4", "4 / 4", ""}, {f.ID.Text, f.lblNavLocation.Text, f.CustomerName.Text})
+                   Assert.Empty(Column(f.DataGridView1, 1))
+                   Ui.Click(f.btnNavFirst)
+                   AssertFirstCustomer(f, 4)
                End Sub)
         Assert.Equal(4, Sql("SELECT ID FROM CustomerData").Count)
     End Sub
 
     <Fact>
-    Public Sub DeletesAfterConfirmingAndClosesWhenNoneIsLeft()
+    Public Sub DeletesAfterConfirmingAndClosesWhenNoneIsLeftThenMakesABlankOne()
         SeedCustomers()
         FirstStart()
         Dim ids = Function() Sql("SELECT ID FROM CustomerData ORDER BY ID").Select(Function(r) CInt(r(0))).ToArray()
         Dim closed As Boolean
         Ledger(Sub(f)
+                   Ui.Click(f.btnNavLast)
                    Ui.Click(f.btnDelete)
                    Assert.Equal({1, 2, 3}, ids())
-                   Ui.Click(f.btnDelete)
-                   Assert.Equal({2, 3}, ids())
-                   Assert.Equal("2", f.ID.Text)
                    f.mnuDelete.PerformClick()
-                   Assert.Equal({3}, ids())
+                   Assert.Equal({1, 2}, ids())
+                   Assert.Equal({"2", "2 / 2"}, {f.ID.Text, f.lblNavLocation.Text})
+                   Ui.Click(f.btnNavFirst)
+                   AssertFirstCustomer(f, 2)
+                   Ui.Click(f.btnDelete)
+                   Assert.Equal({2}, ids())
                    f.mnuDelete.PerformClick()
                    Assert.Empty(ids())
                    closed = Not f.Visible
                End Sub, Ui.Reply(DialogResult.Cancel), Ui.Reply(DialogResult.OK), Ui.Reply(DialogResult.OK), Ui.Reply(DialogResult.OK))
         Assert.True(closed)
+        Ledger(Sub(f)
+                   Assert.Equal({"4", "1 / 1", ""}, {f.ID.Text, f.lblNavLocation.Text, f.CustomerName.Text})
+                   f.CustomerName.Text = "新規"
+               End Sub)
+        Assert.Equal({"4", "新規"}, Sql("SELECT ID, CustomerName FROM CustomerData").Single().Select(Function(v) v.ToString()))
     End Sub
 
     <Fact>
@@ -186,23 +206,29 @@ Public Class CustomerDataTests
     <Fact>
     Public Sub OrdersOfTheSelectedVisitAreAddedEditedAndDeleted()
         SeedCustomers()
+        ' The newest visit has no orders yet.
+        Sql("INSERT INTO ComeRecord (RecID, ID, ComeDateTime, Place, NumberPerson, TotalPayment) VALUES (3, 1, '2026-06-01 19:00:00', 'テラス', 2, 0)")
         FirstStart()
         Dim orders = Function() Sql("SELECT RecID, OrderClass, OrderDetail, Price, Amount FROM OrderRecord ORDER BY OrderID").Select(Function(r) String.Join(",", r)).ToArray()
         Ledger(Sub(f)
                    Dim g = f.DataGridView2
+                   Assert.Empty(Column(g, 1))
                    TypeInto(g, g.NewRowIndex, 1, "枝豆")
-                   g.CurrentCell = g.Rows(0).Cells(1)
-                   Assert.Equal({"1,False,刺身,1000,1", "2,True,ビール,500,2", "2,False,枝豆,0,1"}, orders())
-                   Assert.Equal({"ビール", "枝豆"}, Column(g, 1))
+                   Assert.Equal({"枝豆"}, Column(g, 1))
+                   ' Another visit is chosen while the order grid is on its new row.
+                   f.DataGridView1.CurrentCell = f.DataGridView1.Rows(1).Cells(1)
+                   Assert.Equal({"1,False,刺身,1000,1", "2,True,ビール,500,2", "3,False,枝豆,0,1"}, orders())
+                   Assert.Equal({"ビール"}, Column(g, 1))
+                   TypeInto(g, g.NewRowIndex, 1, "冷奴")
                    TypeInto(g, 0, 2, "600")
-                   g.CurrentCell = g.Rows(1).Cells(1)
-                   Assert.Equal("2,True,ビール,600,2", orders()(1))
+                   Assert.Equal({"2,True,ビール,600,2", "2,False,冷奴,0,1"}, orders().Where(Function(o) o.StartsWith("2,")))
+                   Assert.Equal({"ビール", "冷奴"}, Column(g, 1))
                    PressDelete(g, 1)
                    Assert.Equal({"ビール"}, Column(g, 1))
-                   f.DataGridView1.CurrentCell = f.DataGridView1.Rows(1).Cells(1)
+                   f.DataGridView1.CurrentCell = f.DataGridView1.Rows(2).Cells(1)
                    Assert.Equal({"刺身"}, Column(g, 1))
                End Sub, Ui.Reply(DialogResult.Yes))
-        Assert.Equal(2, orders().Length)
+        Assert.Equal(3, orders().Length)
     End Sub
 
     <Fact>
@@ -213,7 +239,12 @@ Public Class CustomerDataTests
         FirstStart()
         Ledger(Sub(f)
                    Dim g = f.DataGridView2
-                   Ui.Raise(g, "OnCellDoubleClick", New DataGridViewCellEventArgs(1, g.NewRowIndex))
+                   ' A double-click on the new row: the first click enters it, the second starts editing.
+                   g.CurrentCell = g.Rows(g.NewRowIndex).Cells(1)
+                   g.BeginEdit(True)
+                   Ui.Raise(g, "OnCellDoubleClick", New DataGridViewCellEventArgs(1, g.CurrentCellAddress.Y))
+                   Assert.Equal({"ビール", "刺身盛合せ", "寿司", "日本酒"}, Column(g, 1))
+                   g.CurrentCell = g.Rows(0).Cells(1)
                    Assert.Equal({"ビール", "刺身盛合せ", "寿司", "日本酒"}, Column(g, 1))
                End Sub, Ui.Use(Of MenuList)(Sub(m)
                                                 m.dgvFoodMenu.Rows(0).Selected = True
