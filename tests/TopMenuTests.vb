@@ -89,6 +89,13 @@ Public Class TopMenuTests
                End Sub)
     End Sub
 
+    ''' <summary>The list's columns: header, width and format, as TopMenu_Load sets them.</summary>
+    Private Function ListColumns() As String()
+        Dim look As String() = Nothing
+        Ui.Run(Sub() look = Forms.TopMenu.DataGridView.Columns.Cast(Of DataGridViewColumn)().Select(Function(c) c.HeaderText & "|" & c.Width & "|" & c.DefaultCellStyle.Format).ToArray())
+        Return look
+    End Function
+
     Private Function Search(ByVal column As String, ByVal key As String, ByVal ParamArray answers() As Action(Of Form)) As List(Of String)
         Return Ui.Answer(Sub()
                              Forms.TopMenu.SearchColumn.Text = column
@@ -101,8 +108,11 @@ Public Class TopMenuTests
     Public Sub SearchComparesByColumnKindAndShowAllClears()
         SeedCustomers()
         FirstStart()
+        Dim designed = ListColumns()
+        Assert.Equal({"顧客名|95|", "登録日|100|yyyy/MM/dd (ddd)"}, {designed(3), designed(11)})
         Search("ID", "2")
         Assert.Equal({2}, ListedIDs())
+        Assert.Equal(designed, ListColumns())
         Search("RFM", "5")
         Assert.Equal({2, 3}, ListedIDs())
         Search("顧客名", "山田")
@@ -111,8 +121,10 @@ Public Class TopMenuTests
         Assert.Equal({2}, ListedIDs())
         Search("登録日", "2026/03/01")
         Assert.Equal({1}, ListedIDs())
+        Ui.Run(Sub() Assert.Equal("2026/03/01 (日)", Forms.TopMenu.DataGridView.Rows(0).Cells(11).FormattedValue))
         Ui.Run(Sub() Ui.Click(Forms.TopMenu.ShowAllButton))
         Assert.Equal({1, 2, 3}, ListedIDs())
+        Assert.Equal(designed, ListColumns())
         Ui.Run(Sub() Assert.Equal("", Forms.TopMenu.SearchColumn.Text & Forms.TopMenu.SearchKey.Text))
     End Sub
 
@@ -152,10 +164,15 @@ Public Class TopMenuTests
                                                  f.Close()
                                              End Sub)
         Ui.Answer(Sub() Ui.Click(Forms.TopMenu.Button_CustomerDataOpen), rename)
+        ' A click of the mouse on the header of customer 3's row, while customer 1's row is current.
         Ui.Answer(Sub()
                       Dim grid = Forms.TopMenu.DataGridView
-                      grid.CurrentCell = grid.Rows(2).Cells(0)
-                      Ui.Raise(grid, "OnRowHeaderMouseClick", New DataGridViewCellMouseEventArgs(-1, 2, 0, 0, New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0)))
+                      Assert.Equal(0, grid.CurrentCellAddress.Y)
+                      Dim row = grid.GetRowDisplayRectangle(2, False)
+                      Dim click As New MouseEventArgs(MouseButtons.Left, 1, grid.RowHeadersWidth \ 2, row.Y + row.Height \ 2, 0)
+                      Ui.Raise(grid, "OnMouseDown", click)
+                      Ui.Raise(grid, "OnMouseClick", click)
+                      Ui.Raise(grid, "OnMouseUp", click)
                   End Sub, rename)
         Assert.Equal({"1 1 / 3", "3 3 / 3"}, shown)
         Ui.Run(Sub()
@@ -284,6 +301,53 @@ Public Class TopMenuTests
         Assert.Equal("ZALLALOR Version 1.0.0.0", texts)
     End Sub
 
+    ''' <summary>The visible windows whose titles begin with ZALLALOR, in any process, found with xdotool.</summary>
+    Private Shared Function ProgramWindows() As String()
+        Dim xdotool = Process.Start(New ProcessStartInfo("xdotool", "search --onlyvisible --name ^ZALLALOR") With {.UseShellExecute = False, .RedirectStandardOutput = True})
+        Dim ids = xdotool.StandardOutput.ReadToEnd().Split({ControlChars.Lf}, StringSplitOptions.RemoveEmptyEntries)
+        xdotool.WaitForExit()
+        Return ids
+    End Function
+
+    ''' <summary>
+    ''' Starts the program in a process of its own, as its users start it, and waits for the first
+    ''' window that it opens; that window's title is returned once Enter has been pressed in it.
+    ''' </summary>
+    Private Shared Function StartAndPressEnter(ByRef program As Process) As String
+        Dim before = ProgramWindows()
+        program = Process.Start(New ProcessStartInfo("mono", "ZALLALOR.exe") With {.WorkingDirectory = AppDomain.CurrentDomain.BaseDirectory, .UseShellExecute = False, .RedirectStandardOutput = True, .RedirectStandardError = True})
+        For i As Integer = 1 To 300
+            Dim window = ProgramWindows().Except(before).FirstOrDefault()
+            If window IsNot Nothing Then
+                Dim title = Process.Start(New ProcessStartInfo("xdotool", "getwindowname " & window) With {.UseShellExecute = False, .RedirectStandardOutput = True, .StandardOutputEncoding = Text.Encoding.UTF8}).StandardOutput.ReadToEnd().Trim()
+                Threading.Thread.Sleep(500)
+                Process.Start("xdotool", "key --window " & window & " Return").WaitForExit()
+                Return title
+            End If
+            Threading.Thread.Sleep(100)
+        Next
+        Return Nothing
+    End Function
+
+    <Fact>
+    Public Sub SecondStartIsRefusedWhileTheFirstRuns()
+        FirstStart()
+        Dim second As Process = Nothing, third As Process = Nothing
+        Try
+            Assert.Equal("ZALLALOR", StartAndPressEnter(second))
+            Assert.True(second.WaitForExit(20000), "The second start did not end.")
+            Ui.Run(Sub() Assert.True(Forms.TopMenu.Visible))
+            ' Once the first has ended, a start works again: past the trial notice it keeps running.
+            Ui.Run(Sub() Forms.TopMenu.Close())
+            Assert.Equal("ZALLALOR 試用期間のご案内", StartAndPressEnter(third))
+            Assert.False(third.WaitForExit(3000), "The start after the first had ended did not run.")
+        Finally
+            For Each program In {second, third}
+                If program IsNot Nothing AndAlso Not program.HasExited Then program.Kill()
+            Next
+        End Try
+    End Sub
+
     <Fact>
     Public Sub HelpAndLinksGoToTheDesktopOpener()
         Dim opened = Opener()
@@ -293,9 +357,10 @@ Public Class TopMenuTests
                    Forms.TopMenu.nmuHome.PerformClick()
                    Forms.TopMenu.mnuSerial.PerformClick()
                End Sub)
-        Dim lines = Written(opened, 3)
-        Assert.EndsWith("/ZALLALOR.chm", lines(0))
-        Assert.Equal({"http://www.sample-soft.example/", "http://www.sample-soft.example/software/zallalor/zallalor.html"}, lines.Skip(1).OrderBy(Function(l) l.Length).ToArray())
+        ' The three openers run side by side, so they may write in any order.
+        Dim lines = Written(opened, 3).OrderBy(Function(l) l.Length).ToArray()
+        Assert.Equal({"http://www.sample-soft.example/", "http://www.sample-soft.example/software/zallalor/zallalor.html"}, lines.Take(2))
+        Assert.EndsWith("/ZALLALOR.chm", lines(2))
     End Sub
 
     <Fact>
