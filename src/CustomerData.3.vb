@@ -612,8 +612,8 @@ Partial Public Class CustomerData
         Dim intLeftRow As Integer = intCurrentRow(intGrid)
         intCurrentRow(intGrid) = If(dgvGrid.CurrentCell Is Nothing, -1, dgvGrid.CurrentCell.RowIndex)
         If Not blnRowValidating AndAlso intLeftRow >= 0 AndAlso intLeftRow <> intCurrentRow(intGrid) AndAlso intLeftRow < dgvGrid.Rows.Count Then
-            ' Mono adds a row to the table whenever the new row is entered; left with nothing in it,
-            ' it is taken back rather than saved.
+            ' The row added to the table when the new row was entered (LedgerGrid), left with nothing
+            ' in it, is taken back rather than saved, as .NET takes it back.
             Dim drvLeft As DataRowView = TryCast(dgvGrid.Rows(intLeftRow).DataBoundItem, DataRowView)
             If drvLeft IsNot Nothing AndAlso drvLeft.Row.ItemArray.All(Function(v) v Is DBNull.Value) Then
                 drvLeft.Delete()
