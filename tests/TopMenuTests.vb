@@ -301,12 +301,17 @@ Public Class TopMenuTests
         Assert.Equal("ZALLALOR Version 1.0.0.0", texts)
     End Sub
 
-    ''' <summary>The visible windows whose titles begin with ZALLALOR, in any process, found with xdotool.</summary>
+    ''' <summary>Runs xdotool on the test's display and returns what it printed.</summary>
+    Private Shared Function Xdotool(ByVal arguments As String) As String
+        Dim run = Process.Start(New ProcessStartInfo("xdotool", arguments) With {.UseShellExecute = False, .RedirectStandardOutput = True, .StandardOutputEncoding = Text.Encoding.UTF8})
+        Dim output = run.StandardOutput.ReadToEnd()
+        run.WaitForExit()
+        Return output.Trim()
+    End Function
+
+    ''' <summary>The visible windows whose titles begin with ZALLALOR, in any process.</summary>
     Private Shared Function ProgramWindows() As String()
-        Dim xdotool = Process.Start(New ProcessStartInfo("xdotool", "search --onlyvisible --name ^ZALLALOR") With {.UseShellExecute = False, .RedirectStandardOutput = True})
-        Dim ids = xdotool.StandardOutput.ReadToEnd().Split({ControlChars.Lf}, StringSplitOptions.RemoveEmptyEntries)
-        xdotool.WaitForExit()
-        Return ids
+        Return Xdotool("search --onlyvisible --name ^ZALLALOR").Split({ControlChars.Lf}, StringSplitOptions.RemoveEmptyEntries)
     End Function
 
     ''' <summary>
@@ -319,9 +324,9 @@ Public Class TopMenuTests
         For i As Integer = 1 To 300
             Dim window = ProgramWindows().Except(before).FirstOrDefault()
             If window IsNot Nothing Then
-                Dim title = Process.Start(New ProcessStartInfo("xdotool", "getwindowname " & window) With {.UseShellExecute = False, .RedirectStandardOutput = True, .StandardOutputEncoding = Text.Encoding.UTF8}).StandardOutput.ReadToEnd().Trim()
+                Dim title = Xdotool("getwindowname " & window)
                 Threading.Thread.Sleep(500)
-                Process.Start("xdotool", "key --window " & window & " Return").WaitForExit()
+                Xdotool("key --window " & window & " Return")
                 Return title
             End If
             Threading.Thread.Sleep(100)
