@@ -598,9 +598,9 @@ Partial Public Class CustomerData
     End Sub
 
     ' Mono's DataGridView never raises RowValidated. There the row that was left is validated once
-    ' the current cell has moved to another row, when the row's edit has been committed. As in
-    ' .NET, no row is validated from within the validation of another or through a refill
-    ' (RefillGrid).
+    ' the current cell has moved to another row, when the row's edit has been committed, and the
+    ' current row once the focus has left the grid. As in .NET, no row is validated from within the
+    ' validation of another or through a refill (RefillGrid).
     Private intCurrentRow() As Integer = {-1, -1}
     Private blnRowValidating As Boolean
 
@@ -611,26 +611,34 @@ Partial Public Class CustomerData
         Dim intGrid As Integer = If(dgvGrid Is DataGridView1, 0, 1)
         Dim intLeftRow As Integer = intCurrentRow(intGrid)
         intCurrentRow(intGrid) = If(dgvGrid.CurrentCell Is Nothing, -1, dgvGrid.CurrentCell.RowIndex)
-        If Not blnRowValidating AndAlso intLeftRow >= 0 AndAlso intLeftRow <> intCurrentRow(intGrid) AndAlso intLeftRow < dgvGrid.Rows.Count Then
-            ' The row added to the table when the new row was entered (LedgerGrid), left with nothing
-            ' in it, is taken back rather than saved, as .NET takes it back.
-            Dim drvLeft As DataRowView = TryCast(dgvGrid.Rows(intLeftRow).DataBoundItem, DataRowView)
-            If drvLeft IsNot Nothing AndAlso drvLeft.Row.ItemArray.All(Function(v) v Is DBNull.Value) Then
-                drvLeft.Delete()
-                Exit Sub
-            End If
-            blnRowValidating = True
-            Try
-                ' A row that was being added is put into the table first, as .NET does before RowValidated.
-                If drvLeft IsNot Nothing AndAlso drvLeft.IsNew Then drvLeft.EndEdit()
-                If intGrid = 0 Then
-                    DataGridView1_RowValidated(sender, New DataGridViewCellEventArgs(0, intLeftRow))
-                Else
-                    DataGridView2_RowValidated(sender, New DataGridViewCellEventArgs(0, intLeftRow))
-                End If
-            Finally
-                blnRowValidating = False
-            End Try
+        If intLeftRow <> intCurrentRow(intGrid) Then ValidateGridRow(dgvGrid, intLeftRow)
+    End Sub
+
+    Private Sub DataGridView_Validated(ByVal sender As Object, ByVal e As System.EventArgs) _
+                                       Handles DataGridView1.Validated, DataGridView2.Validated
+        If Type.GetType("Mono.Runtime") Is Nothing Then Exit Sub
+        Dim dgvGrid As DataGridView = CType(sender, DataGridView)
+        If dgvGrid.CurrentCell IsNot Nothing Then ValidateGridRow(dgvGrid, dgvGrid.CurrentCell.RowIndex)
+    End Sub
+
+    Private Sub ValidateGridRow(ByVal dgvGrid As DataGridView, ByVal intRow As Integer)
+        If blnRowValidating OrElse intRow < 0 OrElse intRow >= dgvGrid.Rows.Count Then Exit Sub
+        ' The row added to the table when the new row was entered (LedgerGrid), left with nothing in
+        ' it, is not saved; once another row is current it is taken back, as .NET takes it back.
+        Dim drvRow As DataRowView = TryCast(dgvGrid.Rows(intRow).DataBoundItem, DataRowView)
+        If drvRow IsNot Nothing AndAlso drvRow.Row.ItemArray.All(Function(v) v Is DBNull.Value) Then
+            If intRow <> dgvGrid.CurrentCellAddress.Y Then drvRow.Delete()
+            Exit Sub
         End If
+        blnRowValidating = True
+        Try
+            If dgvGrid Is DataGridView1 Then
+                DataGridView1_RowValidated(dgvGrid, New DataGridViewCellEventArgs(0, intRow))
+            Else
+                DataGridView2_RowValidated(dgvGrid, New DataGridViewCellEventArgs(0, intRow))
+            End If
+        Finally
+            blnRowValidating = False
+        End Try
     End Sub
 End Class

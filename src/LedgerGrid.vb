@@ -3,18 +3,61 @@
 ''' row is entered and puts it in the new row's place, in a state that it loses when the table is
 ''' refilled (the grid then shows its last row as the new row), and, where the table is empty,
 ''' cancels that row and adds another. There the row is added as .NET shows it: above the new row,
-''' which stays, and made current.
+''' which stays, and made current. It goes straight into the table: Mono ends the edit of a row
+''' still being added (AddNew) when a value typed into it is refused, and then shows that row twice.
+''' So a row that is not yet saved (Added) is the row being added, and Escape outside an edit takes
+''' it back, as .NET cancels the row being added.
 ''' </summary>
 Public Class LedgerGrid
     Inherits DataGridView
+
+    ' The bindings are counted, so that a move into the new row that a refill has overtaken (the row
+    ' that was left is saved and the table refilled) adds no row.
+    Private intBinding As Integer
+    Private intBindingOfMove As Integer
+
+    Protected Overrides Sub OnDataSourceChanged(ByVal e As EventArgs)
+        intBinding += 1
+        MyBase.OnDataSourceChanged(e)
+    End Sub
+
+    Protected Overrides Function SetCurrentCellAddressCore(ByVal columnIndex As Integer, ByVal rowIndex As Integer, ByVal setAnchorCellAddress As Boolean, ByVal validateCurrentCell As Boolean, ByVal throughMouseClick As Boolean) As Boolean
+        Dim intOuterMove As Integer = intBindingOfMove
+        intBindingOfMove = intBinding
+        Try
+            Return MyBase.SetCurrentCellAddressCore(columnIndex, rowIndex, setAnchorCellAddress, validateCurrentCell, throughMouseClick)
+        Finally
+            intBindingOfMove = intOuterMove
+        End Try
+    End Function
 
     Protected Overrides Sub OnUserAddedRow(ByVal e As DataGridViewRowEventArgs)
         If Type.GetType("Mono.Runtime") Is Nothing Then
             MyBase.OnUserAddedRow(e)
             Exit Sub
         End If
+        If intBindingOfMove <> intBinding Then Exit Sub
         Dim intColumn As Integer = CurrentCellAddress.X
-        BindingContext(DataSource, DataMember).AddNew()
+        Dim dtTable As DataTable = CType(DataSource, DataTable)
+        dtTable.Rows.Add(dtTable.NewRow())
         SetCurrentCellAddressCore(intColumn, NewRowIndex - 1, True, False, False)
     End Sub
+
+    Protected Overrides Function ProcessDataGridViewKey(ByVal e As KeyEventArgs) As Boolean
+        If Type.GetType("Mono.Runtime") Is Nothing OrElse e.KeyCode <> Keys.Escape Then Return MyBase.ProcessDataGridViewKey(e)
+        ' Mono leaves the focus on the editing box that a cancelled edit hides; .NET gives it back.
+        If IsCurrentCellInEditMode Then
+            MyBase.ProcessDataGridViewKey(e)
+            Focus()
+            Return True
+        End If
+        Dim drvCurrent As DataRowView = If(CurrentRow Is Nothing, Nothing, TryCast(CurrentRow.DataBoundItem, DataRowView))
+        If drvCurrent Is Nothing OrElse drvCurrent.Row.RowState <> DataRowState.Added Then Return MyBase.ProcessDataGridViewKey(e)
+        ' Emptied first, it is not saved when the current cell leaves it. No cell is then current until
+        ' one is clicked, as entering the new row would add a row again.
+        drvCurrent.Row.ItemArray = Enumerable.Repeat(DBNull.Value, drvCurrent.Row.ItemArray.Length).ToArray()
+        CurrentCell = Nothing
+        If drvCurrent.Row.RowState = DataRowState.Added Then drvCurrent.Delete()
+        Return True
+    End Function
 End Class

@@ -28,12 +28,18 @@ Public Class CustomerDataTests
                                                   End Sub)}.Concat(answers).ToArray())
     End Function
 
-    ''' <summary>Types into a grid cell as a person does: the cell clicked, the text typed and Enter pressed.</summary>
-    Private Shared Sub TypeInto(ByVal grid As DataGridView, ByVal row As Integer, ByVal column As Integer, ByVal text As String)
+    ''' <summary>Types into a grid cell as a person does: the cell clicked, the text typed and Enter (or another key) pressed.</summary>
+    Private Shared Sub TypeInto(ByVal grid As DataGridView, ByVal row As Integer, ByVal column As Integer, ByVal text As String, Optional ByVal key As Keys = Keys.Enter)
+        grid.Focus()
         grid.CurrentCell = grid.Rows(row).Cells(column)
         grid.BeginEdit(True)
         grid.EditingControl.Text = text
-        grid.GetType().GetMethod("ProcessDialogKey", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(grid, {Keys.Enter})
+        PressKey(grid, key)
+    End Sub
+
+    ''' <summary>A key pressed in a grid, through the grid's own key processing.</summary>
+    Private Shared Sub PressKey(ByVal grid As DataGridView, ByVal key As Keys)
+        grid.GetType().GetMethod("ProcessDialogKey", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(grid, {key})
         Ui.Pump()
     End Sub
 
@@ -201,6 +207,46 @@ Public Class CustomerDataTests
                    PressDelete(g, 0)
                    Assert.Equal(1500L.ToString("C"), f.txtTotalPrice.Text)
                End Sub, Ui.Reply(DialogResult.Yes), Ui.Reply(DialogResult.Yes))
+    End Sub
+
+    <Fact>
+    Public Sub RowsLeftByLeavingTheGridAreSaved()
+        SeedCustomers()
+        FirstStart()
+        Ledger(Sub(f)
+                   ' Customer 2 has no visits.
+                   Ui.Press(f.btnNavNext)
+                   TypeInto(f.DataGridView1, f.DataGridView1.NewRowIndex, 1, "テラス", Keys.Tab)
+                   Ui.Press(f.Introducer)
+                   Assert.Equal({"2,テラス,2,0"}, Sql("SELECT ID, Place, NumberPerson, TotalPayment FROM ComeRecord WHERE RecID > 2").Select(Function(r) String.Join(",", r)))
+                   TypeInto(f.DataGridView2, f.DataGridView2.NewRowIndex, 1, "納豆", Keys.Tab)
+                   Ui.Press(f.btnNavPrev)
+                   Ui.Press(f.btnNavNext)
+                   Assert.Equal({"テラス"}, Column(f.DataGridView1, 1))
+                   Assert.Equal({"納豆"}, Column(f.DataGridView2, 1))
+                   TypeInto(f.DataGridView2, f.DataGridView2.NewRowIndex, 1, "冷奴", Keys.Tab)
+                   Ui.Press(f.btnClose)
+               End Sub)
+        Assert.Equal({"3,納豆", "3,冷奴"}, Sql("SELECT RecID, OrderDetail FROM OrderRecord WHERE OrderID > 2 ORDER BY OrderID").Select(Function(r) String.Join(",", r)))
+        Assert.Single(Sql("SELECT RecID FROM ComeRecord WHERE RecID > 2"))
+    End Sub
+
+    <Fact>
+    Public Sub AWrongValueInANewRowIsRefusedAndEscapeTakesTheRowBack()
+        SeedCustomers()
+        FirstStart()
+        Dim said = Ledger(Sub(f)
+                              Dim g = f.DataGridView1
+                              TypeInto(g, g.NewRowIndex, 2, "abc")
+                              Assert.Equal({"abc", "4"}, {g.EditingControl.Text, CStr(g.Rows.Count)})
+                              PressKey(g, Keys.Escape)
+                              PressKey(g, Keys.Escape)
+                              Assert.Equal(3, g.Rows.Count)
+                              TypeInto(g, g.NewRowIndex, 1, "南")
+                              Assert.Equal({"南", "支店", "本店"}, Column(g, 1))
+                          End Sub, Ui.Reply(DialogResult.OK))
+        Assert.StartsWith("ZALLALOR: 入力値が不正です。", said(1))
+        Assert.Equal({"1,南,2"}, Sql("SELECT ID, Place, NumberPerson FROM ComeRecord WHERE RecID > 2").Select(Function(r) String.Join(",", r)))
     End Sub
 
     <Fact>

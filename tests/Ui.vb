@@ -126,6 +126,18 @@ Module Ui
         GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(btn, {EventArgs.Empty})
     End Sub
 
+    ''' <summary>
+    ''' A press and release of the left button on a control, as the mouse gives them: the press moves the
+    ''' focus to it, validating the control that had it, and the release clicks.
+    ''' </summary>
+    Public Sub Press(ByVal ctl As Control)
+        Dim wndProc As MethodInfo = GetType(Control).GetMethod("WndProc", BindingFlags.NonPublic Or BindingFlags.Instance)
+        For Each msg As Integer In {&H201, &H202}
+            wndProc.Invoke(ctl, {Message.Create(ctl.Handle, msg, New IntPtr(If(msg = &H201, 1, 0)), New IntPtr(&H10001))})
+        Next
+        Pump()
+    End Sub
+
     Public Sub Raise(ByVal ctl As Object, ByVal method As String, ByVal e As EventArgs)
         ctl.GetType().GetMethod(method, BindingFlags.NonPublic Or BindingFlags.Instance, Nothing, {e.GetType()}, Nothing).Invoke(ctl, {e})
     End Sub
