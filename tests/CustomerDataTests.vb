@@ -331,6 +331,25 @@ Public Class CustomerDataTests
     End Sub
 
     <Fact>
+    Public Sub PicksAndTheUpdateDateStayWhenMovingToAnotherCustomer()
+        SeedCustomers()
+        Sql("UPDATE CustomerData SET UpdateDate='2026-03-05 00:00:00' WHERE ID=2")
+        Sql("INSERT INTO MTtastedrink (ItemName) VALUES ('ビール')")
+        FirstStart()
+        Ledger(Sub(f)
+                   Ui.Press(f.btnNavNext)
+                   Ui.Press(f.btnListOpen1)
+                   TypeInto(f.DataGridView1, f.DataGridView1.NewRowIndex, 1, "テラス")
+                   Ui.Press(f.btnNavPrev)
+                   Ui.Press(f.btnNavNext)
+                   Assert.Equal({"2 / 3", "ビール"}, {f.lblNavLocation.Text, f.FavoriteDrink.Text})
+                   Assert.Equal(Today, f.UpdateDate.Value.Date)
+               End Sub, Pick("ビール"))
+        Dim stored = Sql("SELECT FavoriteDrink, UpdateDate FROM CustomerData WHERE ID=2").Single()
+        Assert.Equal({"ビール", Today.ToString("d")}, {stored(0), CDate(stored(1)).ToString("d")})
+    End Sub
+
+    <Fact>
     Public Sub TasteListItemsAreAddedRenamedAndDeleted()
         SeedCustomers()
         Sql("INSERT INTO MTtastedrink (ItemName) VALUES ('ビール'), ('ワイン')")
