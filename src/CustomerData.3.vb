@@ -630,6 +630,8 @@ Partial Public Class CustomerData
             If intRow <> dgvGrid.CurrentCellAddress.Y Then drvRow.Delete()
             Exit Sub
         End If
+        ' As in .NET, the row's edit ends before it is validated, so that a changed row reads as Modified.
+        If drvRow IsNot Nothing Then drvRow.EndEdit()
         blnRowValidating = True
         Try
             If dgvGrid Is DataGridView1 Then

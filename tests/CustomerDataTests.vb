@@ -214,6 +214,9 @@ Public Class CustomerDataTests
         SeedCustomers()
         FirstStart()
         Ledger(Sub(f)
+                   TypeInto(f.DataGridView1, 0, 1, "庭", Keys.Tab)
+                   Ui.Press(f.Introducer)
+                   Assert.Equal("庭", Sql("SELECT Place FROM ComeRecord WHERE RecID=2").Single()(0))
                    ' Customer 2 has no visits.
                    Ui.Press(f.btnNavNext)
                    TypeInto(f.DataGridView1, f.DataGridView1.NewRowIndex, 1, "テラス", Keys.Tab)
