@@ -319,7 +319,7 @@ Partial Public Class CustomerData
         ' .NET pulls every bound control's value into the row when the current edit ends or the
         ' position changes; Mono pulls only a control that is validated, so a value set from code
         ' (a taste pick, the update date) is pulled here, before the ledger moves or closes.
-        If Type.GetType("Mono.Runtime") IsNot Nothing Then
+        If RunningOnMono Then
             For Each bndControl As Binding In Me.BindingContext(dtSet.Tables("Customer")).Bindings
                 bndControl.WriteValue()
             Next

@@ -606,7 +606,7 @@ Partial Public Class CustomerData
 
     Private Sub DataGridView_CurrentCellChanged(ByVal sender As Object, ByVal e As System.EventArgs) _
                                                 Handles DataGridView1.CurrentCellChanged, DataGridView2.CurrentCellChanged
-        If Type.GetType("Mono.Runtime") Is Nothing Then Exit Sub
+        If Not RunningOnMono Then Exit Sub
         Dim dgvGrid As DataGridView = CType(sender, DataGridView)
         Dim intGrid As Integer = If(dgvGrid Is DataGridView1, 0, 1)
         Dim intLeftRow As Integer = intCurrentRow(intGrid)
@@ -616,7 +616,7 @@ Partial Public Class CustomerData
 
     Private Sub DataGridView_Validated(ByVal sender As Object, ByVal e As System.EventArgs) _
                                        Handles DataGridView1.Validated, DataGridView2.Validated
-        If Type.GetType("Mono.Runtime") Is Nothing Then Exit Sub
+        If Not RunningOnMono Then Exit Sub
         Dim dgvGrid As DataGridView = CType(sender, DataGridView)
         If dgvGrid.CurrentCell IsNot Nothing Then ValidateGridRow(dgvGrid, dgvGrid.CurrentCell.RowIndex)
     End Sub

@@ -32,7 +32,7 @@ Public Class LedgerGrid
     End Function
 
     Protected Overrides Sub OnUserAddedRow(ByVal e As DataGridViewRowEventArgs)
-        If Type.GetType("Mono.Runtime") Is Nothing Then
+        If Not RunningOnMono Then
             MyBase.OnUserAddedRow(e)
             Exit Sub
         End If
@@ -44,7 +44,7 @@ Public Class LedgerGrid
     End Sub
 
     Protected Overrides Function ProcessDataGridViewKey(ByVal e As KeyEventArgs) As Boolean
-        If Type.GetType("Mono.Runtime") Is Nothing OrElse e.KeyCode <> Keys.Escape Then Return MyBase.ProcessDataGridViewKey(e)
+        If Not RunningOnMono OrElse e.KeyCode <> Keys.Escape Then Return MyBase.ProcessDataGridViewKey(e)
         ' Mono leaves the focus on the editing box that a cancelled edit hides; .NET gives it back.
         If IsCurrentCellInEditMode Then
             MyBase.ProcessDataGridViewKey(e)

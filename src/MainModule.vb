@@ -33,6 +33,8 @@ Module MainModule
 	Public strBMPFilePath As String
 	Public strBRFMFilePath As String
 	Public strArrayWP() As String
+	''' <summary>True under Mono, where some routines stand in for what its Windows Forms does otherwise than .NET's.</summary>
+	Public ReadOnly RunningOnMono As Boolean = Type.GetType("Mono.Runtime") IsNot Nothing
 
 	''' <summary>
 	''' Hands a web address or a document to the desktop's opener. Mono's Process.Start does not

@@ -240,7 +240,7 @@ Public Class TopMenu
 
     ''' <summary>Takes the lock that stands for the named mutex under Mono; False when another process holds it.</summary>
     Private Function LockMutexFile() As Boolean
-        If Type.GetType("Mono.Runtime") Is Nothing Then Return True
+        If Not RunningOnMono Then Return True
         Dim strDir As String = Environment.GetFolderPath(Environment.SpecialFolder.LocalApplicationData)
         Directory.CreateDirectory(strDir)
         objMutexFile = New FileStream(Path.Combine(strDir, "ZALLALOR.lock"), FileMode.OpenOrCreate, FileAccess.ReadWrite, FileShare.ReadWrite)
@@ -364,7 +364,7 @@ Public Class TopMenu
     ''' so there a click on a row header makes that row current and is handed on as .NET does.
     ''' </summary>
     Private Sub DataGridView_MouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles DataGridView.MouseClick
-        If Type.GetType("Mono.Runtime") Is Nothing Then Exit Sub
+        If Not RunningOnMono Then Exit Sub
         Dim hit = DataGridView.HitTest(e.X, e.Y)
         If hit.Type <> DataGridViewHitTestType.RowHeader Then Exit Sub
         DataGridView.CurrentCell = DataGridView.Rows(hit.RowIndex).Cells(0)

@@ -29,7 +29,7 @@ Public MustInherit Class ProgramTest
     ''' <summary>The program's globals and windows start empty, as in a new process.</summary>
     Private Sub NewProcess()
         For Each fld In GetType(MainModule).GetFields(Reflection.BindingFlags.Static Or Reflection.BindingFlags.Public)
-            If Not fld.IsLiteral Then fld.SetValue(Nothing, Nothing)
+            If Not fld.IsLiteral AndAlso Not fld.IsInitOnly Then fld.SetValue(Nothing, Nothing)
         Next
         Ui.Run(Sub()
                    For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
