@@ -22,6 +22,7 @@ Public Class LedgerGrid
     End Sub
 
     Protected Overrides Function SetCurrentCellAddressCore(ByVal columnIndex As Integer, ByVal rowIndex As Integer, ByVal setAnchorCellAddress As Boolean, ByVal validateCurrentCell As Boolean, ByVal throughMouseClick As Boolean) As Boolean
+        If columnIndex <> CurrentCellAddress.X OrElse rowIndex <> CurrentCellAddress.Y Then CancelUntouchedEdit()
         Dim intOuterMove As Integer = intBindingOfMove
         intBindingOfMove = intBinding
         Try
@@ -51,13 +52,44 @@ Public Class LedgerGrid
             Focus()
             Return True
         End If
+        Dim drvCurrent As DataRowView = RowBeingAdded()
+        If drvCurrent Is Nothing Then Return MyBase.ProcessDataGridViewKey(e)
+        TakeBack(drvCurrent)
+        Return True
+    End Function
+
+    ' Mono ends every edit by committing what the editing box holds, an empty text where the cell held
+    ' nothing, so an edit begun and ended without typing fills in the row's defaults; .NET commits only
+    ' a cell that was changed. So an edit left unchanged is cancelled before Mono ends it: when another
+    ' cell is clicked or made current, or the focus leaves the grid.
+    Private Sub CancelUntouchedEdit()
+        Dim ctlEditing As IDataGridViewEditingControl = TryCast(EditingControl, IDataGridViewEditingControl)
+        If RunningOnMono AndAlso IsCurrentCellInEditMode AndAlso ctlEditing IsNot Nothing AndAlso Not ctlEditing.EditingControlValueChanged Then CancelEdit()
+    End Sub
+
+    Protected Overrides Sub OnMouseDown(ByVal e As MouseEventArgs)
+        CancelUntouchedEdit()
+        MyBase.OnMouseDown(e)
+    End Sub
+
+    ' The row being added that the focus leaves with nothing in it is taken back, as .NET shows none.
+    Protected Overrides Sub OnLeave(ByVal e As EventArgs)
+        CancelUntouchedEdit()
+        MyBase.OnLeave(e)
+        Dim drvCurrent As DataRowView = RowBeingAdded()
+        If RunningOnMono AndAlso drvCurrent IsNot Nothing AndAlso drvCurrent.Row.ItemArray.All(Function(v) v Is DBNull.Value) Then TakeBack(drvCurrent)
+    End Sub
+
+    Private Function RowBeingAdded() As DataRowView
         Dim drvCurrent As DataRowView = If(CurrentRow Is Nothing, Nothing, TryCast(CurrentRow.DataBoundItem, DataRowView))
-        If drvCurrent Is Nothing OrElse drvCurrent.Row.RowState <> DataRowState.Added Then Return MyBase.ProcessDataGridViewKey(e)
-        ' Emptied first, it is not saved when the current cell leaves it. No cell is then current until
-        ' one is clicked, as entering the new row would add a row again.
+        Return If(drvCurrent IsNot Nothing AndAlso drvCurrent.Row.RowState = DataRowState.Added, drvCurrent, Nothing)
+    End Function
+
+    ' Emptied first, it is not saved when the current cell leaves it. No cell is then current until
+    ' one is clicked, as entering the new row would add a row again.
+    Private Sub TakeBack(ByVal drvCurrent As DataRowView)
         drvCurrent.Row.ItemArray = Enumerable.Repeat(DBNull.Value, drvCurrent.Row.ItemArray.Length).ToArray()
         CurrentCell = Nothing
         If drvCurrent.Row.RowState = DataRowState.Added Then drvCurrent.Delete()
-        Return True
-    End Function
+    End Sub
 End Class

@@ -252,6 +252,31 @@ Public Class CustomerDataTests
         Assert.Equal({"1,南,2"}, Sql("SELECT ID, Place, NumberPerson FROM ComeRecord WHERE RecID > 2").Select(Function(r) String.Join(",", r)))
     End Sub
 
+    ''' <summary>Clicks a grid cell with the mouse, twice for a double-click.</summary>
+    Private Shared Sub ClickCell(ByVal grid As DataGridView, ByVal row As Integer, ByVal column As Integer, Optional ByVal clicks As Integer = 1)
+        Dim cell As Drawing.Rectangle = grid.GetCellDisplayRectangle(column, row, False)
+        Ui.Press(grid, cell.X + 5, cell.Y + 5, clicks)
+    End Sub
+
+    <Fact>
+    Public Sub AnEditEndedWithoutTypingStoresNothingAndLeavesNoRow()
+        SeedCustomers()
+        FirstStart()
+        Ledger(Sub(f)
+                   Dim g = f.DataGridView1
+                   ClickCell(g, g.NewRowIndex, 1)
+                   ClickCell(g, g.CurrentCellAddress.Y, 1)
+                   Assert.True(g.IsCurrentCellInEditMode)
+                   Ui.Press(f.Introducer)
+                   Assert.Equal({"支店", "本店", "3"}, Column(g, 1).Concat({CStr(g.Rows.Count)}))
+                   ClickCell(g, 0, 1)
+                   ClickCell(f.DataGridView2, f.DataGridView2.NewRowIndex, 1, 2)
+                   Ui.Press(f.Introducer)
+                   Assert.Equal({"ビール", "2"}, Column(f.DataGridView2, 1).Concat({CStr(f.DataGridView2.Rows.Count)}))
+               End Sub, Ui.Reply(DialogResult.Cancel))
+        Assert.Equal({2L, 2L}, {Sql("SELECT COUNT(*) FROM ComeRecord").Single()(0), Sql("SELECT COUNT(*) FROM OrderRecord").Single()(0)})
+    End Sub
+
     <Fact>
     Public Sub OrdersOfTheSelectedVisitAreAddedEditedAndDeleted()
         SeedCustomers()

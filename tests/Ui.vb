@@ -128,12 +128,16 @@ Module Ui
 
     ''' <summary>
     ''' A press and release of the left button on a control, as the mouse gives them: the press moves the
-    ''' focus to it, validating the control that had it, and the release clicks.
+    ''' focus to it, validating the control that had it, and the release clicks. Two clicks are a
+    ''' double-click, which a grid finds at the pointer, so the pointer is put there.
     ''' </summary>
-    Public Sub Press(ByVal ctl As Control)
+    Public Sub Press(ByVal ctl As Control, Optional ByVal x As Integer = 1, Optional ByVal y As Integer = 1, Optional ByVal clicks As Integer = 1)
         Dim wndProc As MethodInfo = GetType(Control).GetMethod("WndProc", BindingFlags.NonPublic Or BindingFlags.Instance)
-        For Each msg As Integer In {&H201, &H202}
-            wndProc.Invoke(ctl, {Message.Create(ctl.Handle, msg, New IntPtr(If(msg = &H201, 1, 0)), New IntPtr(&H10001))})
+        Cursor.Position = ctl.PointToScreen(New Drawing.Point(x, y))
+        For i As Integer = 1 To clicks
+            For Each msg As Integer In {If(i = 1, &H201, &H203), &H202}
+                wndProc.Invoke(ctl, {Message.Create(ctl.Handle, msg, New IntPtr(If(msg = &H202, 0, 1)), New IntPtr(y << 16 Or x))})
+            Next
         Next
         Pump()
     End Sub
