@@ -624,12 +624,9 @@ Partial Public Class CustomerData
     Private Sub ValidateGridRow(ByVal dgvGrid As DataGridView, ByVal intRow As Integer)
         If blnRowValidating OrElse intRow < 0 OrElse intRow >= dgvGrid.Rows.Count Then Exit Sub
         ' The row added to the table when the new row was entered (LedgerGrid), left with nothing in
-        ' it, is not saved; once another row is current it is taken back, as .NET takes it back.
+        ' it, is not saved; the grid takes it back.
         Dim drvRow As DataRowView = TryCast(dgvGrid.Rows(intRow).DataBoundItem, DataRowView)
-        If drvRow IsNot Nothing AndAlso drvRow.Row.ItemArray.All(Function(v) v Is DBNull.Value) Then
-            If intRow <> dgvGrid.CurrentCellAddress.Y Then drvRow.Delete()
-            Exit Sub
-        End If
+        If drvRow IsNot Nothing AndAlso drvRow.Row.ItemArray.All(Function(v) v Is DBNull.Value) Then Exit Sub
         ' As in .NET, the row's edit ends before it is validated, so that a changed row reads as Modified.
         If drvRow IsNot Nothing Then drvRow.EndEdit()
         blnRowValidating = True

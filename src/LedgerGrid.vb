@@ -1,12 +1,12 @@
 ''' <summary>
-''' The grids of the customer ledger. Mono's DataGridView adds a row to its table as soon as the new
-''' row is entered and puts it in the new row's place, in a state that it loses when the table is
-''' refilled (the grid then shows its last row as the new row), and, where the table is empty,
-''' cancels that row and adds another. There the row is added as .NET shows it: above the new row,
-''' which stays, and made current. It goes straight into the table: Mono ends the edit of a row
-''' still being added (AddNew) when a value typed into it is refused, and then shows that row twice.
-''' So a row that is not yet saved (Added) is the row being added, and Escape outside an edit takes
-''' it back, as .NET cancels the row being added.
+''' The grids of the customer ledger and of the list dialog (tasteList). Mono's DataGridView adds a
+''' row to its table as soon as the new row is entered and puts it in the new row's place, in a state
+''' that it loses when the table is refilled (the grid then shows its last row as the new row), and,
+''' where the table is empty, cancels that row and adds another. There the row is added as .NET
+''' shows it: above the new row, which stays, and made current. It goes straight into the table: Mono
+''' ends the edit of a row still being added (AddNew) when a value typed into it is refused, and then
+''' shows that row twice. So a row that is not yet saved (Added) is the row being added, and Escape
+''' outside an edit takes it back, as .NET cancels the row being added.
 ''' </summary>
 Public Class LedgerGrid
     Inherits DataGridView
@@ -52,9 +52,11 @@ Public Class LedgerGrid
             Focus()
             Return True
         End If
-        Dim drvCurrent As DataRowView = RowBeingAdded()
-        If drvCurrent Is Nothing Then Return MyBase.ProcessDataGridViewKey(e)
-        TakeBack(drvCurrent)
+        Dim rowCurrent As DataRow = RowBeingAdded()
+        If rowCurrent Is Nothing Then Return MyBase.ProcessDataGridViewKey(e)
+        ' Emptied first, it is not saved when the current cell leaves it, and is taken back then.
+        rowCurrent.ItemArray = Enumerable.Repeat(DBNull.Value, rowCurrent.ItemArray.Length).ToArray()
+        CurrentCell = Nothing
         Return True
     End Function
 
@@ -72,24 +74,31 @@ Public Class LedgerGrid
         MyBase.OnMouseDown(e)
     End Sub
 
-    ' The row being added that the focus leaves with nothing in it is taken back, as .NET shows none.
     Protected Overrides Sub OnLeave(ByVal e As EventArgs)
         CancelUntouchedEdit()
         MyBase.OnLeave(e)
-        Dim drvCurrent As DataRowView = RowBeingAdded()
-        If RunningOnMono AndAlso drvCurrent IsNot Nothing AndAlso drvCurrent.Row.ItemArray.All(Function(v) v Is DBNull.Value) Then TakeBack(drvCurrent)
+        If IsEmpty(RowBeingAdded()) Then CurrentCell = Nothing
     End Sub
 
-    Private Function RowBeingAdded() As DataRowView
+    ' The row being added that is left with nothing in it, for another row or outside the grid, is
+    ' taken back, as .NET takes it back and shows no row for it. Where it is left for no cell (Escape,
+    ' the focus leaving), no cell is current until one is clicked, as entering the new row would add
+    ' a row again.
+    Private rowAdding As DataRow
+
+    Protected Overrides Sub OnCurrentCellChanged(ByVal e As EventArgs)
+        MyBase.OnCurrentCellChanged(e)
+        Dim rowLeft As DataRow = rowAdding
+        rowAdding = RowBeingAdded()
+        If rowLeft IsNot rowAdding AndAlso IsEmpty(rowLeft) Then rowLeft.Delete()
+    End Sub
+
+    Private Function RowBeingAdded() As DataRow
         Dim drvCurrent As DataRowView = If(CurrentRow Is Nothing, Nothing, TryCast(CurrentRow.DataBoundItem, DataRowView))
-        Return If(drvCurrent IsNot Nothing AndAlso drvCurrent.Row.RowState = DataRowState.Added, drvCurrent, Nothing)
+        Return If(RunningOnMono AndAlso drvCurrent IsNot Nothing AndAlso drvCurrent.Row.RowState = DataRowState.Added, drvCurrent.Row, Nothing)
     End Function
 
-    ' Emptied first, it is not saved when the current cell leaves it. No cell is then current until
-    ' one is clicked, as entering the new row would add a row again.
-    Private Sub TakeBack(ByVal drvCurrent As DataRowView)
-        drvCurrent.Row.ItemArray = Enumerable.Repeat(DBNull.Value, drvCurrent.Row.ItemArray.Length).ToArray()
-        CurrentCell = Nothing
-        If drvCurrent.Row.RowState = DataRowState.Added Then drvCurrent.Delete()
-    End Sub
+    Private Shared Function IsEmpty(ByVal rowAdded As DataRow) As Boolean
+        Return rowAdded IsNot Nothing AndAlso rowAdded.RowState = DataRowState.Added AndAlso rowAdded.ItemArray.All(Function(v) v Is DBNull.Value)
+    End Function
 End Class

@@ -23,6 +23,7 @@ Public Class tasteList
     Public Sub New(ByVal TableName As String, ByVal FormTitle As String)
 
         InitializeComponent()
+        KeepGridColumns(dgvTasteList)
 
         '呼び出し元の値を引き継ぐ
         strTableName = TableName
@@ -216,23 +217,25 @@ Public Class tasteList
 
     End Sub
 
-    ' Mono's grid fails when its rows are replaced while an edit ends, and when the row just
-    ' added is still pending as it starts the next one. So once the current cell has moved on,
-    ' the added row is put into the table, and the refill follows when the grid is done.
+    ' Mono's grid fails when its rows are replaced while an edit ends, so the refill follows once
+    ' the current cell has moved on and the grid is done.
     Private blnReDataSet As Boolean
 
     Private Sub dgvTasteList_CurrentCellChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles dgvTasteList.CurrentCellChanged
         If blnReDataSet Then
             blnReDataSet = False
-            Me.BindingContext(dgvTasteList.DataSource).EndCurrentEdit()
             BeginInvoke(New MethodInvoker(AddressOf ReDataSetSub))
         End If
     End Sub
 
+    ' As the ledger's grids (RefillGrid), the grid is unbound while its table is refilled: under Mono
+    ' a grid refilled while bound loses rows and its current row.
     Public Sub ReDataSetSub()
+        dgvTasteList.DataSource = Nothing
         dtSet.Clear()
         dtAdp = New OleDb.OleDbDataAdapter("SELECT * FROM " & strTableName, Conn)
         dtAdp.Fill(dtSet, "List")
+        dgvTasteList.DataSource = dtSet.Tables("List")
         dgvTasteList.AllowUserToDeleteRows = False
     End Sub
 

@@ -23,7 +23,7 @@ Partial Class tasteList
         Me.TableLayoutPanel1 = New System.Windows.Forms.TableLayoutPanel
         Me.OK_Button = New System.Windows.Forms.Button
         Me.Cancel_Button = New System.Windows.Forms.Button
-        Me.dgvTasteList = New System.Windows.Forms.DataGridView
+        Me.dgvTasteList = New LedgerGrid
         Me.btnItemAdd = New System.Windows.Forms.Button
         Me.txtItem = New System.Windows.Forms.TextBox
         Me.TableLayoutPanel1.SuspendLayout()

@@ -50,9 +50,11 @@ Public Class CustomerDataTests
         Ui.Raise(box, "OnValidated", EventArgs.Empty)
     End Sub
 
-    Private Shared Sub PressDelete(ByVal grid As DataGridView, ByVal row As Integer)
+    Private Shared Sub PressDelete(ByVal grid As DataGridView, ByVal ParamArray rows() As Integer)
         grid.ClearSelection()
-        grid.Rows(row).Selected = True
+        For Each row As Integer In rows
+            grid.Rows(row).Selected = True
+        Next
         Ui.Raise(grid, "OnKeyUp", New KeyEventArgs(Keys.Delete))
     End Sub
 
@@ -388,8 +390,10 @@ Public Class CustomerDataTests
                End Sub, Ui.Use(Of tasteList)(Sub(t)
                                                  Dim g = t.dgvTasteList
                                                  TypeInto(g, g.NewRowIndex, 1, "日本酒")
+                                                 TypeInto(g, g.NewRowIndex, 1, "焼酎")
+                                                 Assert.Equal({"ビール", "ワイン", "日本酒", "焼酎"}, Column(g, 1))
                                                  TypeInto(g, 0, 1, "生ビール")
-                                                 PressDelete(g, 1)
+                                                 PressDelete(g, 1, 3)
                                                  Assert.Equal({"生ビール", "日本酒"}, Column(g, 1))
                                                  Ui.Click(t.Cancel_Button)
                                              End Sub), Ui.Reply(DialogResult.Yes))
