@@ -626,7 +626,7 @@ Partial Public Class CustomerData
         ' The row added to the table when the new row was entered (LedgerGrid), left with nothing in
         ' it, is not saved; the grid takes it back.
         Dim drvRow As DataRowView = TryCast(dgvGrid.Rows(intRow).DataBoundItem, DataRowView)
-        If drvRow IsNot Nothing AndAlso drvRow.Row.ItemArray.All(Function(v) v Is DBNull.Value) Then Exit Sub
+        If drvRow IsNot Nothing AndAlso LedgerGrid.IsEmpty(drvRow.Row) Then Exit Sub
         ' As in .NET, the row's edit ends before it is validated, so that a changed row reads as Modified.
         If drvRow IsNot Nothing Then drvRow.EndEdit()
         blnRowValidating = True

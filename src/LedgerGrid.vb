@@ -98,7 +98,8 @@ Public Class LedgerGrid
         Return If(RunningOnMono AndAlso drvCurrent IsNot Nothing AndAlso drvCurrent.Row.RowState = DataRowState.Added, drvCurrent.Row, Nothing)
     End Function
 
-    Private Shared Function IsEmpty(ByVal rowAdded As DataRow) As Boolean
+    ''' <summary>True for a row being added (Added) that holds nothing yet.</summary>
+    Friend Shared Function IsEmpty(ByVal rowAdded As DataRow) As Boolean
         Return rowAdded IsNot Nothing AndAlso rowAdded.RowState = DataRowState.Added AndAlso rowAdded.ItemArray.All(Function(v) v Is DBNull.Value)
     End Function
 End Class
