@@ -232,6 +232,7 @@ Module ClassRegistry
             regHKCU.Close()
         Catch er As NullReferenceException
             regHKCU = Registry.CurrentUser.CreateSubKey(MyKey)
+            regHKCU.Close()
         End Try
     End Sub
 
@@ -355,7 +356,7 @@ Module ClassRegistry
 
         Try
             regHKCU = Registry.CurrentUser.CreateSubKey(MyKey)
-            strBPPFilePath = regHKCU.GetValue("Program").ToString & "\BitplusPro.exe"
+            strBPPFilePath = regHKCU.GetValue("Program", "").ToString & "\BitplusPro.exe"
             regHKCU.Close()
         Catch ex As NullReferenceException
         End Try
@@ -368,7 +369,7 @@ Module ClassRegistry
 
         Try
             regHKCU = Registry.CurrentUser.CreateSubKey(MyKey)
-            strBMPFilePath = regHKCU.GetValue("Program").ToString
+            strBMPFilePath = regHKCU.GetValue("Program", "").ToString
             regHKCU.Close()
         Catch ex As NullReferenceException
         End Try
@@ -381,7 +382,7 @@ Module ClassRegistry
 
         Try
             regHKCU = Registry.CurrentUser.CreateSubKey(MyKey)
-            strBRFMFilePath = regHKCU.GetValue("Program").ToString
+            strBRFMFilePath = regHKCU.GetValue("Program", "").ToString
             regHKCU.Close()
         Catch ex As NullReferenceException
         End Try
@@ -408,9 +409,11 @@ Module ClassRegistry
 
         Try
             regHKCU = Registry.CurrentUser.OpenSubKey(MyKey)
-            getWindowPos = regHKCU.GetValue("WindowPos")
+            getWindowPos = regHKCU.GetValue("WindowPos", strNullWindow)
+            regHKCU.Close()
         Catch er As NullReferenceException
             regHKCU = Registry.CurrentUser.CreateSubKey(MyKey)
+            regHKCU.Close()
             getWindowPos = strNullWindow
         End Try
     End Function

@@ -295,11 +295,11 @@ Partial Public Class CustomerData
         Dim intRID As Integer
         If DataGridView1.Rows.Count = 0 Then
             intRID = 0
-        ElseIf (DataGridView1.Rows.Count = 1 And DataGridView1.Rows(0).IsNewRow = True) Then
+        ElseIf DataGridView1.CurrentRow Is Nothing OrElse DataGridView1.CurrentRow.IsNewRow Then
             intRID = 0
         Else
-            ' Cell 6 is RecID, the last column of the ComeRec SELECT. When the grid holds only the
-            ' new-row placeholder or nothing at all, 0 is used instead.
+            ' Cell 6 is RecID, the last column of the ComeRec SELECT. When no row or the new-row
+            ' placeholder is current, 0 is used instead.
             intRID = DataGridView1.CurrentRow.Cells(6).Value.ToString
         End If
 
@@ -696,6 +696,8 @@ Partial Public Class CustomerData
     '追加ボタン
     '-------------------------------------------------------------------------------
     Private Sub btnAdd_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAdd.Click
+        ' As the navigation buttons do, the current record is saved before the reload below.
+        UpdateCustomerData()
         Me.BindingContext(dtSet, "Customer").EndCurrentEdit()
 
         ' The row added locally here is discarded when AddCustomerData reloads dtSet from the

@@ -229,6 +229,7 @@ Partial Public Class CustomerData
 
                     Catch ex As Exception
                         MessageBox.Show("レコードの削除に失敗しました。", "ZALLALOR", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                        Me.DataGridView1.AllowUserToDeleteRows = False
                     Finally
                         If Conn IsNot Nothing Then Conn.Close()
                     End Try
@@ -273,6 +274,7 @@ Partial Public Class CustomerData
 
                     Catch ex As Exception
                         MessageBox.Show("レコードの削除に失敗しました。", "ZALLALOR", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                        Me.DataGridView2.AllowUserToDeleteRows = False
                     Finally
                         If Conn IsNot Nothing Then Conn.Close()
                     End Try

@@ -395,7 +395,7 @@ Partial Public Class CustomerData
             If DataGridView1.Rows(intRowsCnt).IsNewRow = False Then
                 ' Sums column 3 (TotalPayment) over saved and edited rows, skipping the new-row
                 ' placeholder. Empty cells count as 0. For example, 1200 and 800 give 2000.
-                lngTotalPrice += IIf(String.IsNullOrEmpty(DataGridView1(3, intRowsCnt).Value), 0, DataGridView1(3, intRowsCnt).Value)
+                lngTotalPrice += IIf(String.IsNullOrEmpty(Convert.ToString(DataGridView1(3, intRowsCnt).Value)), 0, DataGridView1(3, intRowsCnt).Value)
             End If
         Next
 

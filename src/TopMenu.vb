@@ -482,7 +482,7 @@ Public Class TopMenu
         If ColumnDataType.ToString = "System.DateTime" Then
             ' A date cell keeps only its first 10 characters, which fits the date search when the
             ' culture formats dates as yyyy/MM/dd.
-            SearchKey.Text = ClickColumnData.Substring(0, 10)
+            SearchKey.Text = Strings.Left(ClickColumnData, 10)
         Else
             SearchKey.Text = ClickColumnData
         End If
@@ -603,9 +603,13 @@ Public Class TopMenu
 
         For j As Integer = 0 To DataSourceTable.Rows.Count - 1
             For k As Integer = 0 To DataSourceTable.Columns.Count - 1
-                ' Values are appended as their ToString text with no quoting, and DBNull gives an
-                ' empty field.
-                StringBuilderCSV.Append(DataSourceTable.Rows(j).Item(k))
+                ' Values are appended as their ToString text, and DBNull gives an empty field. A
+                ' value holding a comma, a double quote or a line break is quoted, its quotes doubled.
+                Dim strField As String = DataSourceTable.Rows(j).Item(k).ToString()
+                If strField.IndexOfAny(New Char() {","c, """"c, ControlChars.Cr, ControlChars.Lf}) >= 0 Then
+                    strField = """" & strField.Replace("""", """""") & """"
+                End If
+                StringBuilderCSV.Append(strField)
                 If k < DataSourceTable.Columns.Count - 1 Then
                     StringBuilderCSV.Append(",")
                 End If

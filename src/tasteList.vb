@@ -40,7 +40,7 @@ Public Class tasteList
             ' Only a selected cell in the item column counts, and blank items are skipped. Rows
             ' are joined in grid order, so selecting "A" and "B" gives "A" & vbCrLf & "B". With no
             ' selection the result is "".
-            If (dgvTasteList.Rows(i).Cells(1).Selected) And Trim(dgvTasteList.Rows(i).Cells(1).Value) <> "" Then
+            If (dgvTasteList.Rows(i).Cells(1).Selected) And Trim(Convert.ToString(dgvTasteList.Rows(i).Cells(1).Value)) <> "" Then
                 If strGetValue = "" Then
                     strGetValue = dgvTasteList.Rows(i).Cells(1).Value.ToString()
                 Else
@@ -205,6 +205,7 @@ Public Class tasteList
 
                     Catch ex As Exception ' エラー処理
                         MessageBox.Show("レコードの削除に失敗しました。", "ZALLALOR", MessageBoxButtons.OK, MessageBoxIcon.Hand)
+                        Me.dgvTasteList.AllowUserToDeleteRows = False
                     Finally
                         If Conn Is Nothing = False Then
                             Conn.Close()

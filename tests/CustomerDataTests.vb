@@ -72,6 +72,8 @@ Public Class CustomerDataTests
     <Fact>
     Public Sub LoadShowsCustomerListsVisitsOrdersAndTotal()
         SeedCustomers()
+        ' A visit whose payment is empty counts as 0.
+        Sql("INSERT INTO ComeRecord (RecID, ID, ComeDateTime, Place, NumberPerson, TotalPayment) VALUES (3, 1, '2026-04-01 19:00:00', '出前', 1, NULL)")
         FirstStart()
         Ledger(Sub(f)
                    Assert.Equal({"1", "1 / 3", "山田太郎", "ヤマダタロウ", "男性", "A", "鈴木", "メモ"}, {f.ID.Text, f.lblNavLocation.Text, f.CustomerName.Text, f.Furigana.Text, f.Sex.Text, f.Rank.Text, f.SalesStaff.Text, f.OtherMemo.Text})
@@ -80,7 +82,7 @@ Public Class CustomerDataTests
                    Assert.Equal({"佐藤", "鈴木"}, f.SalesStaff.Items.Cast(Of String)())
                    Assert.Equal({"A", "B"}, f.Rank.Items.Cast(Of String)())
                    Assert.Equal({"受信する", "電話", "自宅"}, {f.EmailReception.Items(0), f.ContactMethod.Items(0), f.ContactPlace.Items(0)})
-                   Assert.Equal({"支店", "本店"}, Column(f.DataGridView1, 1))
+                   Assert.Equal({"支店", "本店", "出前"}, Column(f.DataGridView1, 1))
                    Assert.Equal({"ビール"}, Column(f.DataGridView2, 1))
                    Assert.Equal(True, f.DataGridView2.Rows(0).Cells(0).Value)
                    Assert.Equal(2000L.ToString("C"), f.txtTotalPrice.Text)
@@ -143,9 +145,10 @@ Public Class CustomerDataTests
     Public Sub AddsACustomer()
         SeedCustomers()
         FirstStart()
-        ' Added from customer 3, who has no visits, after customer 1, who has.
+        ' Added from customer 3, who has no visits, after customer 1, who has; the edit made before is kept.
         Ledger(Sub(f)
                    Ui.Click(f.btnNavLast)
+                   Enter(f.CustomerName, "鈴木次郎")
                    Ui.Click(f.btnAdd)
                    Assert.Equal({"4", "4 / 4", ""}, {f.ID.Text, f.lblNavLocation.Text, f.CustomerName.Text})
                    Assert.Empty(Column(f.DataGridView1, 1))
@@ -153,6 +156,7 @@ Public Class CustomerDataTests
                    AssertFirstCustomer(f, 4)
                End Sub)
         Assert.Equal(4, Sql("SELECT ID FROM CustomerData").Count)
+        Assert.Equal("鈴木次郎", Sql("SELECT CustomerName FROM CustomerData WHERE ID=3").Single()(0))
     End Sub
 
     <Fact>
@@ -346,7 +350,8 @@ Public Class CustomerDataTests
     <Fact>
     Public Sub TasteButtonsAppendPickedItemsToTheirBoxes()
         SeedCustomers()
-        Sql("INSERT INTO MTtastedrink (ItemName) VALUES ('ビール'), ('ワイン'), ('焼酎')")
+        ' An item left empty is not picked.
+        Sql("INSERT INTO MTtastedrink (ItemName) VALUES ('ビール'), (NULL), ('ワイン'), ('焼酎')")
         Sql("INSERT INTO MTtastefood (ItemName) VALUES ('刺身'), ('納豆')")
         FirstStart()
         Ledger(Sub(f)

@@ -76,7 +76,11 @@ Public Class TopMenuTests
 
     <Fact>
     Public Sub ClosingSavesWindowPlacementAndStartRestoresIt()
+        ' Settings kept by a start that never closed hold no placement yet: the start takes the
+        ' default one, maximized.
+        Registry.CurrentUser.CreateSubKey("Software\Pelvolor\ZALLALOR\Setting").Close()
         FirstStart()
+        Assert.Equal("2", strArrayWP(0))
         Ui.Run(Sub()
                    Forms.TopMenu.WindowState = FormWindowState.Normal
                    Forms.TopMenu.SetBounds(30, 40, 800, 600)
@@ -195,11 +199,13 @@ Public Class TopMenuTests
     <Fact>
     Public Sub ExportsCustomersAsShiftJisCsv()
         SeedCustomers()
+        Sql("UPDATE CustomerData SET CoName='山田商事, ""本社""' WHERE ID=1")
         FirstStart()
         Dim lines = Export(Function() Forms.TopMenu.mnuCustomerDataCsv)
         Assert.StartsWith("ID,SendCheck,SendTest,SendException,Rank,RFMvalue,CustomerName,", lines(0))
         Assert.Equal(4, lines.Length)
         Assert.StartsWith("1,False,False,False,,3,山田太郎,", lines(1))
+        Assert.Contains(",03-2222,,,""山田商事, """"本社"""""",", lines(1))
     End Sub
 
     <Fact>
