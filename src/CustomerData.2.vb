@@ -252,10 +252,10 @@ Partial Public Class CustomerData
 
         '更新日時をセット
         If dtSetSub.Tables("ComeRec").Rows.Count > 0 Then
-            ' Because ComeRec is sorted by ComeDateTime descending, cell (0,0) holds the newest
-            ' visit time, and that becomes the update date.
+            ' Because ComeRec is filled by ComeDateTime descending, its row 0 holds the newest
+            ' visit time, however the grid is sorted, and that becomes the update date.
             ' Under Mono the picker's Text takes only its own long date, so the date goes to Value.
-            UpdateDate.Value = DataGridView1(0, 0).Value
+            UpdateDate.Value = dtSetSub.Tables("ComeRec").Rows(0).Item(0)
         End If
 
     End Sub

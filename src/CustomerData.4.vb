@@ -10,16 +10,16 @@ Partial Public Class CustomerData
     Private Sub ExecuteSQL(ByRef dgvDataGridView As DataGridView, ByVal intRow As Integer)
         Dim OleDbCmd As OleDbCommand            'データベースに更新クエリーを投げるコマンド
         Dim strSQL As String                    'クエリ文
-        ' intRow indexes both the grid and its DataTable, so grid rows and table rows must line
-        ' up.
-        Dim dtView As DataTable = CType(dgvDataGridView.DataSource, DataTable)           '行の状態を取得するデータテーブル
+        ' intRow indexes the grid. A grid sorted by a column header lists its rows otherwise than
+        ' its DataTable, so the state is that of the grid row's own data row.
+        Dim drRow As DataRow = CType(dgvDataGridView.Rows(intRow).DataBoundItem, DataRowView).Row           '行の状態を取得するデータ行
         Dim lstParam As New List(Of Object)     'クエリのパラメータ（出現順）
 
         strSQL = ""
 
         ' Deleted, Detached and Unchanged rows return without touching the database. Deletions are
         ' not written here.
-        Select Case dtView.Rows(intRow).RowState
+        Select Case drRow.RowState
             Case DataRowState.Added
                 Select Case dgvDataGridView.Name
                     Case "DataGridView1"
@@ -135,7 +135,7 @@ Partial Public Class CustomerData
 
             ' The row is marked unchanged only after ExecuteNonQuery succeeds. On failure it keeps
             ' its Added or Modified state.
-            dtView.Rows(intRow).AcceptChanges() 'データベースにUpdateできた場合データテーブルに適用を行う
+            drRow.AcceptChanges() 'データベースにUpdateできた場合データテーブルに適用を行う
 
             ' The INSERT supplies no RecID or OrderID, so reloading is what brings the key the
             ' database stored into column 6.

@@ -216,6 +216,23 @@ Public Class CustomerDataTests
     End Sub
 
     <Fact>
+    Public Sub AVisitEditedInTheGridSortedByAHeaderIsSaved()
+        SeedCustomers()
+        FirstStart()
+        Ledger(Sub(f)
+                   Dim g = f.DataGridView1
+                   ' A click on the header of 人数 sorts the visits by it: 本店 (2 persons) comes first.
+                   Dim header As Drawing.Rectangle = g.GetCellDisplayRectangle(2, -1, False)
+                   Ui.Press(g, header.X + 5, header.Y + 5)
+                   Assert.Equal({"本店", "支店"}, Column(g, 1))
+                   TypeInto(g, 0, 1, "庭")
+                   g.CurrentCell = g.Rows(1).Cells(1)
+                   Assert.Equal(#5/3/2026#, f.UpdateDate.Value.Date)
+               End Sub)
+        Assert.Equal({"庭", "支店"}, Sql("SELECT Place FROM ComeRecord ORDER BY RecID").Select(Function(r) CStr(r(0))))
+    End Sub
+
+    <Fact>
     Public Sub RowsLeftByLeavingTheGridAreSaved()
         SeedCustomers()
         FirstStart()
