@@ -33,7 +33,7 @@ Partial Class CustomerData
     Friend WithEvents MailAddress2 As System.Windows.Forms.TextBox
     Friend WithEvents MailAddress1 As System.Windows.Forms.TextBox
     Friend WithEvents Label_MailAddress3 As System.Windows.Forms.Label
-    Friend WithEvents Label__MailAddress2 As System.Windows.Forms.Label
+    Friend WithEvents Label_MailAddress2 As System.Windows.Forms.Label
     Friend WithEvents Label_MailAddress1 As System.Windows.Forms.Label
     Friend WithEvents Label_UpdateDate As System.Windows.Forms.Label
     Friend WithEvents UpdateDate As System.Windows.Forms.DateTimePicker

@@ -86,7 +86,7 @@ Partial Class CustomerData
         Me.MailAddress2 = New System.Windows.Forms.TextBox
         Me.MailAddress1 = New System.Windows.Forms.TextBox
         Me.Label_MailAddress3 = New System.Windows.Forms.Label
-        Me.Label__MailAddress2 = New System.Windows.Forms.Label
+        Me.Label_MailAddress2 = New System.Windows.Forms.Label
         Me.Label_MailAddress1 = New System.Windows.Forms.Label
         Me.Label_Sex = New System.Windows.Forms.Label
         Me.SendException = New System.Windows.Forms.CheckBox
@@ -222,7 +222,7 @@ Partial Class CustomerData
         Me.PanelHeader.Controls.Add(Me.MailAddress2)
         Me.PanelHeader.Controls.Add(Me.MailAddress1)
         Me.PanelHeader.Controls.Add(Me.Label_MailAddress3)
-        Me.PanelHeader.Controls.Add(Me.Label__MailAddress2)
+        Me.PanelHeader.Controls.Add(Me.Label_MailAddress2)
         Me.PanelHeader.Controls.Add(Me.Label_MailAddress1)
         Me.PanelHeader.Controls.Add(Me.Label_Sex)
         Me.PanelHeader.Controls.Add(Me.SendException)
@@ -889,14 +889,14 @@ Partial Class CustomerData
         Me.Label_MailAddress3.TabIndex = 22
         Me.Label_MailAddress3.Text = "メールアドレス3"
         '
-        'Label__MailAddress2
+        'Label_MailAddress2
         '
-        Me.Label__MailAddress2.AutoSize = True
-        Me.Label__MailAddress2.Location = New System.Drawing.Point(25, 169)
-        Me.Label__MailAddress2.Name = "Label__MailAddress2"
-        Me.Label__MailAddress2.Size = New System.Drawing.Size(75, 12)
-        Me.Label__MailAddress2.TabIndex = 21
-        Me.Label__MailAddress2.Text = "メールアドレス2"
+        Me.Label_MailAddress2.AutoSize = True
+        Me.Label_MailAddress2.Location = New System.Drawing.Point(25, 169)
+        Me.Label_MailAddress2.Name = "Label_MailAddress2"
+        Me.Label_MailAddress2.Size = New System.Drawing.Size(75, 12)
+        Me.Label_MailAddress2.TabIndex = 21
+        Me.Label_MailAddress2.Text = "メールアドレス2"
         '
         'Label_MailAddress1
         '

@@ -459,16 +459,16 @@ Partial Public Class CustomerData
         Dim dlgMenuList As MenuList
 
         '現在選択されている行がもし新規行であった場合はlogicalがTrueになる。それ以外はFalse
-        Dim logical As Boolean
+        Dim isNewRow As Boolean
         If Me.DataGridView2.Rows(e.RowIndex).IsNewRow = True Then
             '新規行の時(ひそかなメモ追加の時)
-            logical = True
+            isNewRow = True
         Else
             '既存行の時(単価・数量増加の巻き込み時)
-            logical = False
+            isNewRow = False
         End If
-        ' logical is True only when the double-clicked row is the new-row placeholder.
-        dlgMenuList = New MenuList(logical)
+        ' isNewRow is True only when the double-clicked row is the new-row placeholder.
+        dlgMenuList = New MenuList(isNewRow)
 
         If dlgMenuList.ShowDialog = Windows.Forms.DialogResult.OK Then
 

@@ -18,7 +18,7 @@ Partial Class RegUser
 	'Windows フォーム デザイナーで必要です。
 	Private components As System.ComponentModel.IContainer
     Public WithEvents RegistrationCode As System.Windows.Forms.TextBox
-	Public WithEvents CancelButton_Renamed As System.Windows.Forms.Button
+	Public WithEvents Cancel_Button As System.Windows.Forms.Button
 	Public WithEvents OkButton As System.Windows.Forms.Button
     Public WithEvents RegistrationGroup As System.Windows.Forms.TextBox
     Public WithEvents RegistrationName As System.Windows.Forms.TextBox
@@ -35,7 +35,7 @@ Partial Class RegUser
 	<System.Diagnostics.DebuggerStepThrough()> Private Sub InitializeComponent()
         Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(RegUser))
         Me.RegistrationCode = New System.Windows.Forms.TextBox
-        Me.CancelButton_Renamed = New System.Windows.Forms.Button
+        Me.Cancel_Button = New System.Windows.Forms.Button
         Me.OkButton = New System.Windows.Forms.Button
         Me.RegistrationGroup = New System.Windows.Forms.TextBox
         Me.RegistrationName = New System.Windows.Forms.TextBox
@@ -63,18 +63,18 @@ Partial Class RegUser
         Me.RegistrationCode.Size = New System.Drawing.Size(41, 19)
         Me.RegistrationCode.TabIndex = 2
         '
-        'CancelButton_Renamed
+        'Cancel_Button
         '
-        Me.CancelButton_Renamed.BackColor = System.Drawing.SystemColors.Control
-        Me.CancelButton_Renamed.Cursor = System.Windows.Forms.Cursors.Default
-        Me.CancelButton_Renamed.ForeColor = System.Drawing.SystemColors.ControlText
-        Me.CancelButton_Renamed.Location = New System.Drawing.Point(285, 141)
-        Me.CancelButton_Renamed.Name = "CancelButton_Renamed"
-        Me.CancelButton_Renamed.RightToLeft = System.Windows.Forms.RightToLeft.No
-        Me.CancelButton_Renamed.Size = New System.Drawing.Size(89, 25)
-        Me.CancelButton_Renamed.TabIndex = 4
-        Me.CancelButton_Renamed.Text = "キャンセル"
-        Me.CancelButton_Renamed.UseVisualStyleBackColor = False
+        Me.Cancel_Button.BackColor = System.Drawing.SystemColors.Control
+        Me.Cancel_Button.Cursor = System.Windows.Forms.Cursors.Default
+        Me.Cancel_Button.ForeColor = System.Drawing.SystemColors.ControlText
+        Me.Cancel_Button.Location = New System.Drawing.Point(285, 141)
+        Me.Cancel_Button.Name = "Cancel_Button"
+        Me.Cancel_Button.RightToLeft = System.Windows.Forms.RightToLeft.No
+        Me.Cancel_Button.Size = New System.Drawing.Size(89, 25)
+        Me.Cancel_Button.TabIndex = 4
+        Me.Cancel_Button.Text = "キャンセル"
+        Me.Cancel_Button.UseVisualStyleBackColor = False
         '
         'OkButton
         '
@@ -220,7 +220,7 @@ Partial Class RegUser
         Me.BackColor = System.Drawing.SystemColors.Control
         Me.ClientSize = New System.Drawing.Size(386, 178)
         Me.Controls.Add(Me.RegistrationCode)
-        Me.Controls.Add(Me.CancelButton_Renamed)
+        Me.Controls.Add(Me.Cancel_Button)
         Me.Controls.Add(Me.OkButton)
         Me.Controls.Add(Me.RegistrationGroup)
         Me.Controls.Add(Me.RegistrationName)

@@ -40,7 +40,7 @@ Partial Class TopMenu
         Me.mnuHelpFile = New System.Windows.Forms.ToolStripMenuItem
         Me.mnuVersion = New System.Windows.Forms.ToolStripMenuItem
         Me.mnuOther = New System.Windows.Forms.ToolStripMenuItem
-        Me.nmuHome = New System.Windows.Forms.ToolStripMenuItem
+        Me.mnuHome = New System.Windows.Forms.ToolStripMenuItem
         Me.mnuSoftware = New System.Windows.Forms.ToolStripMenuItem
         Me.mnuBPP = New System.Windows.Forms.ToolStripMenuItem
         Me.mnuBMP = New System.Windows.Forms.ToolStripMenuItem
@@ -200,16 +200,16 @@ Partial Class TopMenu
         '
         'mnuOther
         '
-        Me.mnuOther.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.nmuHome, Me.mnuSoftware, Me.mnuSite})
+        Me.mnuOther.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuHome, Me.mnuSoftware, Me.mnuSite})
         Me.mnuOther.Name = "mnuOther"
         Me.mnuOther.Size = New System.Drawing.Size(64, 20)
         Me.mnuOther.Text = "その他(&O)"
         '
-        'nmuHome
+        'mnuHome
         '
-        Me.nmuHome.Name = "nmuHome"
-        Me.nmuHome.Size = New System.Drawing.Size(193, 22)
-        Me.nmuHome.Text = "サンプルソフト株式会社(&N)"
+        Me.mnuHome.Name = "mnuHome"
+        Me.mnuHome.Size = New System.Drawing.Size(193, 22)
+        Me.mnuHome.Text = "サンプルソフト株式会社(&N)"
         '
         'mnuSoftware
         '
@@ -422,7 +422,7 @@ Partial Class TopMenu
     Friend WithEvents mnuOther As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents mnuRegUser As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents mnuRegKey As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents nmuHome As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuHome As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents mnuSoftware As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents mnuSite As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents mnuADB As System.Windows.Forms.ToolStripMenuItem

@@ -281,7 +281,7 @@ Public Class TopMenu
         ShellOpen(TopPath & "\ZALLALOR.chm")
     End Sub
 
-    Private Sub nmuHome_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles nmuHome.Click
+    Private Sub nmuHome_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuHome.Click
         ShellOpen("http://www.sample-soft.example/")
     End Sub
 
@@ -542,7 +542,7 @@ Public Class TopMenu
 
     Private Sub mnuComeRecordCsv_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuComeRecordCsv.Click
         Dim dbcn As OleDbConnection
-        Dim dbCustomerDa As OleDbDataAdapter
+        Dim dbComeRecordDa As OleDbDataAdapter
         Dim strCn As String
         strCn = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & strMDBFileName & ";Jet OLEDB:Database Password=" & strMDBPasswd & ";"
         dbcn = New OleDbConnection(strCn)
@@ -557,8 +557,8 @@ Public Class TopMenu
                             "CSV出力に際しての注意事項", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             Dim ComeRecordSet As New DataSet("ComeRecord")
             ComeRecordSet.Clear()
-            dbCustomerDa = New OleDbDataAdapter("SELECT * FROM ComeRecord", dbcn)
-            dbCustomerDa.Fill(ComeRecordSet, "ComeRecord")
+            dbComeRecordDa = New OleDbDataAdapter("SELECT * FROM ComeRecord", dbcn)
+            dbComeRecordDa.Fill(ComeRecordSet, "ComeRecord")
             Dim SaveFileDialog As New SaveFileDialog()
             SaveFileDialog.Title = "CSV出力"
             SaveFileDialog.FileName = "PLATCR" & Now.ToString("yyyyMMdd") & ".csv"

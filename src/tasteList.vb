@@ -81,18 +81,18 @@ Public Class tasteList
         dgvTasteList.MultiSelect = True
         dgvTasteList.AllowUserToDeleteRows = False
 
-        Dim numVue As Integer = 0
+        Dim numColumn As Integer = 0
         ' Column 0 must be ID and column 1 the item text; GetValue and CellEnter rely on these
         ' positions.
-        dgvTasteList.Columns(numVue).HeaderText = "ID"
-        dgvTasteList.Columns(numVue).Width = 35
+        dgvTasteList.Columns(numColumn).HeaderText = "ID"
+        dgvTasteList.Columns(numColumn).Width = 35
         dgvTasteList.Columns("ID").Visible = False
 
-        numVue += 1
-        dgvTasteList.Columns(numVue).HeaderText = "品目"
-        dgvTasteList.Columns(numVue).Width = 290
+        numColumn += 1
+        dgvTasteList.Columns(numColumn).HeaderText = "品目"
+        dgvTasteList.Columns(numColumn).Width = 290
 
-        numVue += 1
+        numColumn += 1
         flgEntryCheck = False
 
     End Sub
@@ -110,14 +110,14 @@ Public Class tasteList
         '更新処理を行う
         Try
             Conn.Open()
-            Dim i As Integer, strTmp As String
+            Dim i As Integer, strColumnName As String
             Dim sysCmd As OleDb.OleDbCommand
             Dim strSql As String
             i = dgvTasteList.CurrentCell.ColumnIndex
-            strTmp = dgvTasteList.Columns(i).Name.ToString
+            strColumnName = dgvTasteList.Columns(i).Name.ToString
             ' OleDb binds ? placeholders by position, not by name, so the value parameter must be
             ' added before the ID parameter.
-            strSql = "UPDATE " & strTableName & " SET " & strTmp & "=? WHERE ID=?"
+            strSql = "UPDATE " & strTableName & " SET " & strColumnName & "=? WHERE ID=?"
             sysCmd = New OleDb.OleDbCommand(strSql, Conn)
             sysCmd.Parameters.AddWithValue("@Value", dgvTasteList.CurrentCell.Value.ToString)
             sysCmd.Parameters.AddWithValue("@ID", dgvTasteList.CurrentRow.Cells(0).Value)
@@ -144,18 +144,18 @@ Public Class tasteList
         Try
 
             Conn.Open()
-            Dim i As Integer, strTmp As String
+            Dim i As Integer, strColumnName As String
             i = dgvTasteList.CurrentCell.ColumnIndex
-            strTmp = dgvTasteList.Columns(i).Name.ToString
+            strColumnName = dgvTasteList.Columns(i).Name.ToString
             'レコード追加を行う(名前のみ(ID採番で自動))
-            If strTmp = "ID" Then
+            If strColumnName = "ID" Then
                 MessageBox.Show("IDは直接編集することはできません。", "ZALLALOR", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 ' Leaving here still runs Finally, which closes the connection.
                 Exit Sub
             End If
             Dim strSql As String = ""
             Dim sysCmd As OleDb.OleDbCommand
-            strSql = "INSERT INTO " & strTableName & "(" & strTmp & ") VALUES (?)"
+            strSql = "INSERT INTO " & strTableName & "(" & strColumnName & ") VALUES (?)"
             sysCmd = New OleDb.OleDbCommand(strSql, Conn)
             sysCmd.Parameters.AddWithValue("@Value", dgvTasteList.CurrentCell.EditedFormattedValue.ToString)
             sysCmd.ExecuteNonQuery()

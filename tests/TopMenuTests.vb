@@ -365,7 +365,7 @@ Public Class TopMenuTests
         FirstStart()
         Ui.Run(Sub()
                    Forms.TopMenu.mnuHelpFile.PerformClick()
-                   Forms.TopMenu.nmuHome.PerformClick()
+                   Forms.TopMenu.mnuHome.PerformClick()
                    Forms.TopMenu.mnuSerial.PerformClick()
                End Sub)
         ' The three openers run side by side, so they may write in any order.
