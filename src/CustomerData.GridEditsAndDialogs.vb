@@ -89,7 +89,7 @@ Partial Public Class CustomerData
 
             Dim intColumnIndex As Integer = objDataGridView.CurrentCell.ColumnIndex
             '現在のセルの行と列Indexから列表示名を取得する
-            strColumnName = objDataGridView.Columns(intColumnIndex).Name.ToString
+            strColumnName = objDataGridView.Columns(intColumnIndex).Name
 
             'ID列を直接編集しようとした場合は処理を抜ける
             If strColumnName = "ID" Then
@@ -471,9 +471,6 @@ Partial Public Class CustomerData
         dlgMenuList = New MenuList(isNewRow)
 
         If dlgMenuList.ShowDialog = Windows.Forms.DialogResult.OK Then
-
-            '現在の行のインデックスをとる
-            Dim strdatagridindex As Integer = Me.DataGridView2.CurrentRow.Index
 
             Dim strFoodIDList As String, _
                 strDrinkIDList As String

@@ -348,7 +348,7 @@ Partial Public Class CustomerData
         ' Blank or whitespace-only text is never added to the master table.
         If Trim(cmbComboBox.Text) = "" Then Return False
 
-        If MessageBox.Show("マスタに無い項目が入力されました。" & Chr(13) & Chr(10) & _
+        If MessageBox.Show("マスタに無い項目が入力されました。" & vbCrLf & _
                             "この項目をマスタに追加し、今後リストに表示されるようにしますか。", _
                             "ZALLALOR", MessageBoxButtons.YesNo, MessageBoxIcon.Question) <> DialogResult.Yes Then
             'ダイアログにて追加しないが選ばれたらProcedureを抜ける

@@ -11,9 +11,9 @@ Partial Public Class CustomerData
         Try
             ' strArrayWP(0) chooses the state: 2 means maximized, 1 means minimized, and anything
             ' else means normal with the bounds taken from entries 1 through 4.
-            If strArrayWP(0) = 2 Then
+            If strArrayWP(0) = FormWindowState.Maximized Then
                 WindowState = FormWindowState.Maximized
-            ElseIf strArrayWP(0) = 1 Then
+            ElseIf strArrayWP(0) = FormWindowState.Minimized Then
                 WindowState = FormWindowState.Minimized
             Else
                 WindowState = FormWindowState.Normal

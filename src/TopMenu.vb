@@ -72,9 +72,9 @@ Public Class TopMenu
             ' Index 0 is the window state (2 maximized, 1 minimized, anything else normal). Bounds
             ' are applied only in the normal state.
             strArrayWP = Split(RegWinPos, Delimiter, -1, CompareMethod.Text)
-            If strArrayWP(0) = 2 Then
+            If strArrayWP(0) = FormWindowState.Maximized Then
                 Me.WindowState = FormWindowState.Maximized
-            ElseIf strArrayWP(0) = 1 Then
+            ElseIf strArrayWP(0) = FormWindowState.Minimized Then
                 Me.WindowState = FormWindowState.Minimized
             Else
                 Me.WindowState = FormWindowState.Normal
@@ -107,7 +107,7 @@ Public Class TopMenu
         ClassRegistry.getMdbFileValue()
         ' With no stored path, the database is ZALLALOR.mdb in the startup folder.
         If strMDBFileName = "" Then
-            strMDBFileName = System.Windows.Forms.Application.StartupPath & "\ZALLALOR.mdb"
+            strMDBFileName = System.Windows.Forms.Application.StartupPath & "\" & MDB_FILE_NAME
         End If
         ' When StateValue is 0, the state and trial limit are written before anything reads them.
         ' StateValue is read again below.
@@ -470,16 +470,14 @@ Public Class TopMenu
     End Sub
 
     Private Sub DataGridView_CellDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DataGridView.CellDoubleClick
-        Dim ClickColumnData, ColumnDataType, ColumnName As String
+        Dim ClickColumnData, ColumnDataType As String
         Dim ClickColumnIndex As Short
         ClickColumnIndex = DataGridView.CurrentCell.ColumnIndex
-        ColumnDataType = Nothing
         ' The table column is looked up by the grid's column index, which relies on the grid
         ' columns being generated in table order.
         ColumnDataType = dtSetOp.Tables("CustomerList").Columns(ClickColumnIndex).DataType.ToString()
         ClickColumnData = DataGridView.CurrentCell.Value.ToString()
-        ColumnName = DataGridView.Columns(ClickColumnIndex).Name.ToString()
-        If ColumnDataType.ToString = "System.DateTime" Then
+        If ColumnDataType = "System.DateTime" Then
             ' A date cell keeps only its first 10 characters, which fits the date search when the
             ' culture formats dates as yyyy/MM/dd.
             SearchKey.Text = Strings.Left(ClickColumnData, 10)
@@ -630,12 +628,11 @@ Public Class TopMenu
     End Sub
 
     Private Sub Button_BPP_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button_BPP.Click
-        Dim dataProcess As Process
         Try
             ClassRegistry.getBPPFileValue()
             ' The path is read again on every click, so a changed registry value takes effect
             ' without a restart. Any failure to start the program shows the install message.
-            dataProcess = Process.Start(strBPPFilePath)
+            Process.Start(strBPPFilePath)
         Catch ex As Exception
             MessageBox.Show("BitplusPROがインストールされているか確認してください。", "ZALLALOR", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
@@ -643,23 +640,21 @@ Public Class TopMenu
     End Sub
 
     Private Sub Button_BMP_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button_BMP.Click
-        Dim dataProcess As Process
         Try
             ClassRegistry.getBMPFileValue()
             ' A stored path that ends in the older executable name is redirected to the numbered
             ' executable in the same folder.
             If strBMPFilePath.EndsWith("BitMailPRO.exe") Then strBMPFilePath = strBMPFilePath.Replace("BitMailPRO.exe", "BitMailPRO6.exe")
-            dataProcess = Process.Start(strBMPFilePath)
+            Process.Start(strBMPFilePath)
         Catch ex As Exception
             MessageBox.Show("BitMailPROがインストールされているか確認してください。", "ZALLALOR", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
 
     Private Sub Button_BRFM_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button_BRFM.Click
-        Dim dataProcess As Process
         Try
             ClassRegistry.getBRFMFileValue()
-            dataProcess = Process.Start(strBRFMFilePath)
+            Process.Start(strBRFMFilePath)
         Catch ex As Exception
             MessageBox.Show("BitRFMがインストールされているか確認してください。", "ZALLALOR", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try

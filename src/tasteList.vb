@@ -13,7 +13,7 @@ Public Class tasteList
     Private strFormTitle, strTableName As String
     Private strDisplayMember As String
     Private strValueMember As String
-    Private flgEntryCheck As String
+    Private flgEntryCheck As Boolean
     Private cBuild As OleDb.OleDbCommandBuilder
 
     ''' <summary>
@@ -99,7 +99,7 @@ Public Class tasteList
 
     Private Sub dgvTasteList_CellValueChanged(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dgvTasteList.CellValueChanged
         'レコードの内容が変わったらトリガが発動
-        If CBool(flgEntryCheck) Then Exit Sub
+        If flgEntryCheck Then Exit Sub
         ' An empty ID means the row has no database record yet, so the edit becomes an INSERT
         ' instead of an UPDATE. Under Mono a row being added holds Nothing rather than DBNull.
         If Convert.ToString(dgvTasteList.CurrentRow.Cells(0).Value) = "" Then
@@ -114,7 +114,7 @@ Public Class tasteList
             Dim sysCmd As OleDb.OleDbCommand
             Dim strSql As String
             i = dgvTasteList.CurrentCell.ColumnIndex
-            strColumnName = dgvTasteList.Columns(i).Name.ToString
+            strColumnName = dgvTasteList.Columns(i).Name
             ' OleDb binds ? placeholders by position, not by name, so the value parameter must be
             ' added before the ID parameter.
             strSql = "UPDATE " & strTableName & " SET " & strColumnName & "=? WHERE ID=?"
@@ -146,7 +146,7 @@ Public Class tasteList
             Conn.Open()
             Dim i As Integer, strColumnName As String
             i = dgvTasteList.CurrentCell.ColumnIndex
-            strColumnName = dgvTasteList.Columns(i).Name.ToString
+            strColumnName = dgvTasteList.Columns(i).Name
             'レコード追加を行う(名前のみ(ID採番で自動))
             If strColumnName = "ID" Then
                 MessageBox.Show("IDは直接編集することはできません。", "ZALLALOR", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
