@@ -1,6 +1,6 @@
 Imports System.ComponentModel
 
-''' <summary>The customer ledger's jobs, opened from the main window as a user opens it.</summary>
+''' <summary>What the customer ledger does, opened from the main window as a user opens it.</summary>
 Public Class CustomerDataTests
     Inherits ProgramTest
 

@@ -1,7 +1,7 @@
 Imports System.IO
 Imports Microsoft.Win32
 
-''' <summary>The main window's jobs, from the start.</summary>
+''' <summary>What the main window does, from the start.</summary>
 Public Class TopMenuTests
     Inherits ProgramTest
 
