@@ -458,7 +458,7 @@ Partial Public Class CustomerData
 
         Dim dlgMenuList As MenuList
 
-        '現在選択されている行がもし新規行であった場合はlogicalがTrueになる。それ以外はFalse
+        '現在選択されている行がもし新規行であった場合はisNewRowがTrueになる。それ以外はFalse
         Dim isNewRow As Boolean
         If Me.DataGridView2.Rows(e.RowIndex).IsNewRow = True Then
             '新規行の時(ひそかなメモ追加の時)

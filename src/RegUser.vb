@@ -4,7 +4,7 @@ Option Explicit On
 Friend Class RegUser
 	Inherits System.Windows.Forms.Form
 	
-	Private Sub CancelButton_Renamed_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Cancel_Button.Click
+	Private Sub Cancel_Button_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Cancel_Button.Click
 		'ウインドウを閉じてタスクを終了する
 		Me.Close()
 	End Sub

@@ -281,7 +281,7 @@ Public Class TopMenu
         ShellOpen(TopPath & "\ZALLALOR.chm")
     End Sub
 
-    Private Sub nmuHome_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuHome.Click
+    Private Sub mnuHome_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuHome.Click
         ShellOpen("http://www.sample-soft.example/")
     End Sub
 
