@@ -222,8 +222,7 @@ Public Class CustomerDataTests
         Ledger(Sub(f)
                    Dim g = f.DataGridView1
                    ' A click on the header of 人数 sorts the visits by it: 本店 (2 persons) comes first.
-                   Dim header As Drawing.Rectangle = g.GetCellDisplayRectangle(2, -1, False)
-                   Ui.Press(g, header.X + 5, header.Y + 5)
+                   ClickCell(g, -1, 2)
                    Assert.Equal({"本店", "支店"}, Column(g, 1))
                    TypeInto(g, 0, 1, "庭")
                    g.CurrentCell = g.Rows(1).Cells(1)
